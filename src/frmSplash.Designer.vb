@@ -1,0 +1,76 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmSplash
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSplash))
+        Me.lblVersion = New System.Windows.Forms.Label()
+        Me.lblDisclimer = New System.Windows.Forms.Label()
+        Me.SuspendLayout
+        '
+        'lblVersion
+        '
+        Me.lblVersion.BackColor = System.Drawing.Color.FromArgb(CType(CType(78,Byte),Integer), CType(CType(137,Byte),Integer), CType(CType(202,Byte),Integer))
+        Me.lblVersion.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
+        Me.lblVersion.ForeColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.lblVersion.Location = New System.Drawing.Point(376, 329)
+        Me.lblVersion.Name = "lblVersion"
+        Me.lblVersion.Size = New System.Drawing.Size(67, 14)
+        Me.lblVersion.TabIndex = 4
+        Me.lblVersion.Text = "Version"
+        Me.lblVersion.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'lblDisclimer
+        '
+        Me.lblDisclimer.BackColor = System.Drawing.Color.FromArgb(CType(CType(78,Byte),Integer), CType(CType(137,Byte),Integer), CType(CType(202,Byte),Integer))
+        Me.lblDisclimer.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
+        Me.lblDisclimer.ForeColor = System.Drawing.Color.White
+        Me.lblDisclimer.Location = New System.Drawing.Point(11, 346)
+        Me.lblDisclimer.Name = "lblDisclimer"
+        Me.lblDisclimer.Size = New System.Drawing.Size(460, 67)
+        Me.lblDisclimer.TabIndex = 5
+        Me.lblDisclimer.Text = "This program is in the public domain and may be freely copied. It is designed for" &
+    " use with Microsoft Excel and is distributed with an Excel spreadsheet file."
+        '
+        'frmSplash
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6!, 13!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.ClientSize = New System.Drawing.Size(483, 420)
+        Me.Controls.Add(Me.lblDisclimer)
+        Me.Controls.Add(Me.lblVersion)
+        Me.Cursor = System.Windows.Forms.Cursors.Arrow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Icon = CType(resources.GetObject("$this.Icon"),System.Drawing.Icon)
+        Me.Name = "frmSplash"
+        Me.Opacity = 0.95R
+        Me.ShowInTaskbar = false
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "ICHB1 - Introduction:"
+        Me.ResumeLayout(false)
+
+End Sub
+
+    Public WithEvents lblVersion As System.Windows.Forms.Label
+    Public WithEvents lblDisclimer As System.Windows.Forms.Label
+End Class
