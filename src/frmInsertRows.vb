@@ -70,3 +70,11 @@ Public Class frmInsertRows
     End Function
 
 End Class
+
+''' <summary>
+''' The values of frmInsertRows.CalledFrom: which table gets the rows.
+''' </summary>
+Public Enum eInsertRowsCalledFrom
+    TailwaterXSection = 1
+    DesignQTable = 2
+End Enum

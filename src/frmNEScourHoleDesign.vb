@@ -101,7 +101,7 @@ Public Class frmNEScourHoleDesign
         Dim HFECAQ = 0.0
 
         '   check that the Q data are valid
-        CheckGivenQValueIsValidForComputingTailwater(īsHFECAError, HFECAErrorMessage, HFECAQ)
+        modNEScourHoleDesign.CheckGivenQValueIsValidForComputingTailwater(īsHFECAError, HFECAErrorMessage, HFECAQ)
         If (īsHFECAError) Then
             MessageBox.Show(HFECAErrorMessage)
             Exit Sub
@@ -109,7 +109,7 @@ Public Class frmNEScourHoleDesign
 
         ' The depth relies on the segments built above and on a Q that passed the check.
         Dim HFECATWDepth = 0.0
-        ComputeTailWaterForGivenDesignQ(HFECAQ, HFECATWDepth)
+        modNEScourHoleDesign.ComputeTailWaterForGivenDesignQ(HFECAQ, HFECATWDepth)
 
         frmNEScourHoleDesign1.txtTailWaterDepth.Text = HFECATWDepth.ToString("N2")
 

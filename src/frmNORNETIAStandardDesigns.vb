@@ -79,7 +79,7 @@ Public Class frmNORNETIAStandardDesigns
     End Sub
 
     Private Sub dgvSteelPipeArch_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) _
-                          Handles dgvSteelPipeArch.CellBeginEdit
+                          Handles dgvSteelPipeArch.CellBeginEdit, dgvSteelPipeArch2.CellBeginEdit
         If e.ColumnIndex <> 0 Then
             e.Cancel = True
         End If

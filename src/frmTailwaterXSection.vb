@@ -190,7 +190,7 @@ Public Class frmTailwaterXSection
         ' the printed plot matches the one on screen.
         TWData = PlotCopyTailWaterCrossSectionData1
 
-        MarginScale = 12
+        modPrintTheTailwaterCrossSectionPlot.MarginScale = 12
 
         frmSelectPrinter1.WhichToPrint = WhatToPrint.TailwaterCrossSectionPlot
 

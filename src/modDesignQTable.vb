@@ -43,7 +43,13 @@ Module modDesignQTable
     ''' positions used by paste and insert stay meaningful.
     ''' </summary>
     Sub LinkDesignQTableToFormGrid()
+        ' Mono's DataGridView throws in CalculateColumnCellWidth when it binds an AllCells grid
+        ' that shows the new-row line (here, and again when its handle is made), so the table is
+        ' bound and the handle made with autosize off.
+        frmDesignQTable1.dgDesignQTable.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         frmDesignQTable1.dgDesignQTable.DataSource = DesignQTableDT
+        Dim gridHandle As IntPtr = frmDesignQTable1.dgDesignQTable.Handle
+        frmDesignQTable1.dgDesignQTable.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         For mcol As Integer = 0 To DesignQTableDT.Columns.Count - 1
             frmDesignQTable1.dgDesignQTable.Columns(mcol).HeaderText = DesignQTableDT.Columns(mcol).Caption
             frmDesignQTable1.dgDesignQTable.Columns(mcol).SortMode = DataGridViewColumnSortMode.NotSortable

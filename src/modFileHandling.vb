@@ -9,6 +9,16 @@ Option Compare Text
 Module modFileHandling
 
     ''' <summary>
+    ''' Record sub-codes of the project file, as the save routines write them.
+    ''' </summary>
+    Public Enum InputFileStrings
+        TWQDepthGivenIs = 1
+        TWQDepthData = 2
+        TailWaterRatingCurveStepSize = 2
+        TWRCRowData = 3
+    End Enum
+
+    ''' <summary>
     ''' Set to True by both open and save; nothing in this module sets it back to False.
     ''' </summary>
     Public HaveOpenFile As Boolean

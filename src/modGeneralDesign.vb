@@ -6,6 +6,14 @@ Imports System.IO
 Imports System.Drawing
 
 Module modGeneralDesign
+
+    ''' <summary>
+    ''' The DisplayUnits field of the culvert types file: the units the sizes are typed in.
+    ''' </summary>
+    Public Enum ICHBDisplayUnits
+        Inches = 1
+        Feet = 2
+    End Enum
     Public CulvertTypesDT As DataTable
     Public CulvertShapesDT As DataTable
     Public CulvertStandardSizeNumberDT As DataTable
@@ -344,7 +352,13 @@ Module modGeneralDesign
     Public Sub LinkDesignQTailwaterDataTabletoFormGrid()
         Dim i As Integer
 
+        ' Mono's DataGridView throws in CalculateColumnCellWidth when it binds an AllCells grid
+        ' that shows the new-row line (here, and again when its handle is made), so the table is
+        ' bound and the handle made with autosize off.
+        frmGeneralDesign1.dgvDesignQTW.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         frmGeneralDesign1.dgvDesignQTW.DataSource = DesignQTailwaterDT
+        Dim gridHandle As IntPtr = frmGeneralDesign1.dgvDesignQTW.Handle
+        frmGeneralDesign1.dgvDesignQTW.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
 
         For i = 0 To DesignQTailwaterDT.Columns.Count - 1
             frmGeneralDesign1.dgvDesignQTW.Columns(i).HeaderText = DesignQTailwaterDT.Columns(i).Caption ' set the header

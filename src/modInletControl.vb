@@ -313,7 +313,7 @@ Module modInletControl
                 If Mitered Then
                     EntrCoeff = 0.7
                 Else
-                    EntrCoeff = -0.05
+                    EntrCoeff = -0.5
                 End If
                 CritDepth = modPipeArchGeometry.CriticalDepth(Q, Span, Rise, BR, TR, CR, Hcm)
                 ' Critical depth is capped at the rise so the flow area stays within the arch.
@@ -403,7 +403,7 @@ Module modInletControl
                 If Mitered Then
                     EntrCoeff = 0.7
                 Else
-                    EntrCoeff = -0.05
+                    EntrCoeff = -0.5
                 End If
                 ' Rectangular critical depth depends only on flow and width.
                 CritDepth = RectangularGeometry.CriticalDepth(Q, Width)

@@ -34,6 +34,7 @@ Module modNORNETIAStandardDesign
         modConcretePipeArch.ClearAllRowsFromNORNETIAStandardDesignsForConcretePipeArchDT()
         modSteelPipeArch.ClearAllRowsFromNORNETIAStandardDesignsForSteelPipeArchDT()
         modReinforcedConcreteBox.ClearAllRowsFromNORNETIAStandardDesignsForConcreteBoxDT()
+        modSteelPipeArch2.ClearAllRowsFromNORNETIAStandardDesignsForSteelPipeArch2DT()
     End Sub
     Public Sub ReadStandardDesignParametersAtStartUp()
         ' The table must exist first, because the reader builds each row from its columns.

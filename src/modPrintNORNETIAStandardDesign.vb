@@ -451,7 +451,7 @@ Module modPrintNORNETIAStandardDesign
                 S = New XSectionValues
                 S.ALine.Add("Design")
                 S.ALine.Add("Barrels")
-                S.ALine.Add("(feet)")
+                S.ALine.Add("(inches)")
                 S.ALine.Add("(feet)")
                 S.ALine.Add("HWi/D")
                 S.ALine.Add("(feet)")
@@ -493,7 +493,7 @@ Module modPrintNORNETIAStandardDesign
                 S = New XSectionValues
                 S.ALine.Add("Design")
                 S.ALine.Add("Barrels")
-                S.ALine.Add("(feet)")
+                S.ALine.Add("(inches)")
                 S.ALine.Add("(feet)")
                 S.ALine.Add("HWi/D")
                 S.ALine.Add("(feet)")

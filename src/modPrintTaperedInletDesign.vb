@@ -84,6 +84,7 @@ Module modPrintTaperedInletDesign
         ' with that table on the next page.
         For J As Integer = 1 To CPD.Count - 1
             If CPD(J).PrintDone = False Then
+                CPD(J).ev = ev
                 CPD(J).PrintTheHeader(YPos, True) 'Design results header
                 CPD(J).PrintTheDataLines(YPos, True) 'Design results data
                 If CPD(J).PrintDone = False Then

@@ -128,6 +128,9 @@ Module modStartUp
     End Sub
 
     Sub Main()
-
+        Application.EnableVisualStyles()
+        ' The splash has no border; a click on it closes it and the program goes on.
+        My.Forms.frmSplash.ShowDialog()
+        Application.Run(My.Forms.frmMain)
     End Sub
 End Module

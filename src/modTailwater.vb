@@ -575,12 +575,9 @@ BadFile:
                 clipboardString = clipboardString.Trim ' takes off leading and trailing spaces
 
                 'First level data is split by Carriage Return
-                Dim u As String() = {""}
                 ' Lines are split on vbCr only. The vbLf left from CR LF line ends is removed by
-                ' the Trim below.
-                If InStr(clipboardString, vbCr, CompareMethod.Text) <> 0 Then
-                    u = Split(clipboardString, vbCr, -1, CompareMethod.Text)
-                End If
+                ' the Trim below. Text without a vbCr is one row.
+                Dim u As String() = Split(clipboardString, vbCr, -1, CompareMethod.Text)
 
                 Dim tmpstart As Integer = startRowNum
 

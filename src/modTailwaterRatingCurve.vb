@@ -143,7 +143,7 @@ Module modTailwaterRatingCurve
         _CurrentDataColumn = New DataColumn
         _CurrentDataColumn.AllowDBNull = True
         _CurrentDataColumn.ColumnName = "Area"
-        _CurrentDataColumn.Caption = "Area" & vbCrLf & "(ft^2/s)"
+        _CurrentDataColumn.Caption = "Area" & vbCrLf & "(ft^2)"
         _CurrentDataColumn.DataType = Type.GetType("System.String")
         _CurrentDataColumn.DefaultValue = ""
         TWRatingCurveDT.Columns.Add(_CurrentDataColumn)

@@ -1,0 +1,282 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' Every report, filled through its window, printed without preview on the CUPS PDF printer "PDF"
+''' and read back from the PDF it leaves in the spool folder.
+''' </summary>
+Public Class PrintTests
+
+    Private Const PdfFolder As String = "/var/spool/cups-pdf/ichb1"
+
+    Public Sub New()
+        EnsureStarted()
+    End Sub
+
+    ''' <summary>
+    ''' Does what the printer window's Print button does with "PDF" chosen and Preview unticked
+    ''' (the window itself is opened modally, so it is driven here without showing it), then waits
+    ''' for the new PDF and returns its text. pdftotext ends each page with a form feed.
+    ''' </summary>
+    Private Shared Function PrintAndRead(what As WhatToPrint) As String
+        Dim before = New DirectoryInfo(PdfFolder).GetFiles("*.pdf").ToDictionary(Function(f) f.Name, Function(f) f.LastWriteTimeUtc)
+        Assert.Contains("PDF", frmSelectPrinter1.cmboInstalledPrinters.Items.Cast(Of Object).Select(Function(o) o.ToString))
+        frmSelectPrinter1.WhichToPrint = what
+        frmSelectPrinter1.cmboInstalledPrinters.SelectedItem = "PDF"
+        frmSelectPrinter1.chkPreviewThePrint.Checked = False
+        frmSelectPrinter1.SendToPrinter()
+
+        Dim lastSize As Long = -1
+        Dim deadline = DateTime.Now.AddSeconds(30)
+        Do While DateTime.Now < deadline
+            Threading.Thread.Sleep(200)
+            Dim made = New DirectoryInfo(PdfFolder).GetFiles("*.pdf").
+                Where(Function(f) Not before.ContainsKey(f.Name) OrElse before(f.Name) <> f.LastWriteTimeUtc).
+                OrderByDescending(Function(f) f.LastWriteTimeUtc).FirstOrDefault()
+            If made Is Nothing Then Continue Do
+            ' Read only once the file has stopped growing.
+            If made.Length > 0 AndAlso made.Length = lastSize Then
+                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & made.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim text = p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+                If p.ExitCode = 0 Then Return text
+            End If
+            lastSize = made.Length
+        Loop
+        Throw New TimeoutException("No PDF came out for " & what.ToString)
+    End Function
+
+    ''' <summary>Text of one page (1-based) of a PrintAndRead result.</summary>
+    Private Shared Function Page(text As String, number As Integer) As String
+        Return text.Split(ChrW(12))(number - 1)
+    End Function
+
+    ''' <summary>
+    ''' A grid row's non-blank cells from column firstCol on, as they lie along one line of the
+    ''' printed table.
+    ''' </summary>
+    Private Shared Function RowPattern(grid As DataGridView, row As Integer, Optional firstCol As Integer = 0) As String
+        Dim cells = grid.Rows(row).Cells.Cast(Of DataGridViewCell).Skip(firstCol).
+            Select(Function(c) (c.Value & "").ToString.Trim).Where(Function(s) s <> "")
+        Return String.Join("\s+", cells.Select(Function(s) Regex.Escape(s)))
+    End Function
+
+    ''' <summary>Types a trapezoidal channel into the tailwater cross-section window.</summary>
+    Private Shared Sub TypeCrossSection()
+        frmTailwaterXSection1.Show()
+        TWDataTable.Rows.Clear()
+        For Each point In {"0 106 0.041", "30 101 0.035", "45 100 0.035", "60 101 0.041", "90 106 0.041"}
+            TWDataTable.Rows.Add(point.Split(" "c))
+        Next
+        Type(frmTailwaterXSection1.txtChannelSlope, "0.0037")
+        Type(frmTailwaterXSection1.txtLeftOverBankStation, "30")
+        Type(frmTailwaterXSection1.txtRightOverBankStation, "60")
+    End Sub
+
+    <Fact>
+    Public Sub SiteIdentification_PrintsTheTypedEntries()
+        Dim f = frmSiteIdentification1
+        f.Show()
+        Type(f.txtFileNumber, "F-4417")
+        Type(f.txtCounty, "Pottawattamie")
+        Type(f.txtDesigner, "R. Okafor")
+
+        Dim text = PrintAndRead(WhatToPrint.SiteIdentification)
+
+        Assert.Contains("NORTHFIELD HIGHWAY AGENCY", text)
+        Assert.Contains("F-4417", text)
+        Assert.Contains("R. Okafor", text)
+    End Sub
+
+    <Fact>
+    Public Sub ZallerelRunoffChart_PrintsTheAreaAndTheChartQ()
+        Dim f = frmZallerelRunoffChart1
+        f.Show()
+        Type(f.txtDrainageAreaAcres, "457")
+        f.radbtnSpecify.Checked = True
+        Type(f.txtDescription, "Rolling pasture")
+        Type(f.txtUserLF, "0.6")
+        f.btnComputeQs.PerformClick()
+
+        Dim text = PrintAndRead(WhatToPrint.ZallerelRunoffChart)
+
+        Assert.Contains("ZALLEREL RUNOFF CHART", text)
+        Assert.Contains("Rolling pasture", text)
+        Assert.Matches("Chart Q:\s+" & Regex.Escape(f.lblChartQ.Text) & "\s+cfs", text)
+        Assert.Matches(RowPattern(f.dgvZallerelRunoffChart, 0), text)
+    End Sub
+
+    <Fact>
+    Public Sub TailwaterCrossSectionTable_PrintsTheTypedPoints()
+        TypeCrossSection()
+
+        Dim text = PrintAndRead(WhatToPrint.TailwaterCrossSectionTable)
+
+        Assert.Contains("TAILWATER CHANNEL CROSS-SECTION", text)
+        Assert.Matches("Channel Slope \(ft/ft\):\s+0\.0037", text)
+        Assert.Matches("45\s+100\s+0\.035", text)
+    End Sub
+
+    <Fact>
+    Public Sub TailwaterCrossSectionPlot_PrintsTheManningNZones()
+        TypeCrossSection()
+        frmTailwaterXSection1.Button1.PerformClick()
+        Assert.True(frmTailwaterXSection1.HasPlotDone)
+        ' As the window's plot Print button sets them before it opens the printer window.
+        modPrintTheTailwaterCrossSectionPlot.TWData = TailWaterCrossSectionData1
+        modPrintTheTailwaterCrossSectionPlot.MarginScale = 12
+
+        Dim text = PrintAndRead(WhatToPrint.TailwaterCrossSectionPlot)
+
+        Assert.Contains("TAILWATER, CHANNEL CROSS-SECTION", text)
+        Assert.Contains("0.041", text)
+        Assert.Contains("LOB", text)
+    End Sub
+
+    <Fact>
+    Public Sub TailwaterRatingCurveTable_PrintsTheComputedRows()
+        TypeCrossSection()
+        Dim f = frmTailWaterRatingCurve1
+        f.Show()
+        Type(f.txtTWRatingCurveStepSize, "0.75")
+        f.btnComputePlotRatingCurve.PerformClick()
+        Assert.True(f.HasPlotDone)
+
+        Dim text = PrintAndRead(WhatToPrint.TailwaterRatingCurveTable)
+
+        Assert.Contains("TAILWATER RATING CURVE", text)
+        Assert.Matches("Step Size \(ft\):\s+0\.75", text)
+        Assert.Matches(RowPattern(f.dgvTailwaterRatingCurve, f.dgvTailwaterRatingCurve.Rows.Count - 1), text)
+    End Sub
+
+    <Fact>
+    Public Sub TailwaterRatingCurvePlot_PrintsTheAxes()
+        TypeCrossSection()
+        Dim f = frmTailWaterRatingCurve1
+        f.Show()
+        Type(f.txtTWRatingCurveStepSize, "0.75")
+        f.btnComputePlotRatingCurve.PerformClick()
+        Assert.True(f.HasPlotDone)
+        ' As the window's plot Print button sets them before it opens the printer window.
+        modPrintTailwaterRatingCurvePlot.TWRatingCurve = TailWaterRatingCurve1
+        modPrintTailwaterRatingCurvePlot.MarginScale = 12
+
+        Dim text = PrintAndRead(WhatToPrint.TailwaterRatingCurvePlot)
+
+        Assert.Contains("TAILWATER RATING CURVE", text)
+        Assert.Contains("Q (cfs)", text)
+        Assert.Contains("100.00", text)
+    End Sub
+
+    <Fact>
+    Public Sub EvtazoStandardDesigns_PrintsResultsWithPipeDiametersInInches()
+        Dim f = frmNORNETIAStandardDesigns1
+        f.Show()
+        Type(f.txtTotalQ, "275")
+        Type(f.txtHMin, "2")
+        Type(f.txtHMax, "9")
+        Type(f.txtInletInvertElev, "1012.4")
+        f.chkIncludeMultipleBarrels.Checked = True
+        f.btnCompute.PerformClick()
+        Assert.True(f.dgvStandardConcretePipe.Rows.Count > 0)
+
+        Dim text = PrintAndRead(WhatToPrint.NORNETIACulvertDesign)
+
+        Assert.Contains("IA DOT STANDARD DESIGNS", text)
+        Assert.Contains("1012.4", text)
+        Assert.Matches(RowPattern(f.dgvStandardConcretePipe, 0, 1), text)
+        ' The units line under each pipe table's heading: Design, Barrels, then the diameter's unit.
+        For Each title In {"Concrete Pipe", "Corrugated Metal Pipe"}
+            Dim units = Regex.Match(text, "\n\s*" & title & "\s*\n(?:.*\n)*?\s*Design\s+Barrels\s+(\S+)")
+            Assert.Equal("(inches)", units.Groups(1).Value)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TaperedInletDesign_PrintsResultRowsOnThePageAfterTheFirst()
+        Dim f = frmTaperedInletDesign1
+        f.Show()
+        Type(f.txtQAuto, "600")
+        Type(f.txtHMinAuto, "0")
+        Type(f.txtHMaxAuto, "20")
+        f.chkIncludeMultipleBarrels.Checked = True
+        f.cmdComputeAuto.PerformClick()
+
+        Dim text = PrintAndRead(WhatToPrint.TaperedInletDesign)
+
+        Assert.Contains("Tapered Inlet Design", Page(text, 1))
+        Assert.Matches("600\s+0\s+20\s+YES", Page(text, 1))
+        Assert.Matches(RowPattern(f.dgvTaperedInletDesign, f.dgvTaperedInletDesign.Rows.Count - 1, 1), Page(text, 2))
+    End Sub
+
+    <Fact>
+    Public Sub GeneralCulvertDesign_PrintsTheComputedHeadwater()
+        Dim f = frmGeneralDesign1
+        f.Show()
+        f.cmboCulvertType.SelectedIndex = 0
+        f.radbtnStandardSize.Checked = True
+        DesignQTailwaterDT.Rows.Clear()
+        DesignQTailwaterDT.Rows.Add(True, "50", "180", "2.5")
+        Type(f.txtAllowableHeadwaterElevation, "")
+        Type(f.txtInletInvertElevation, "96.25")
+        Type(f.txtOutletInvertElevation, "95.1")
+        Type(f.txtCulvertBarrelLength, "84")
+        f.btnComputeCulvertHydralics.PerformClick()
+        Assert.Equal(1, f.dgvGeneralCulvertResults.Rows.Count)
+
+        Dim text = PrintAndRead(WhatToPrint.GeneralCulvertDesign)
+
+        Assert.Contains("GENERAL CULVERT DESIGN", text)
+        Assert.Matches("96\.25\s+95\.1\s+84", text)
+        Assert.Matches(RowPattern(f.dgvGeneralCulvertResults, 0), text)
+    End Sub
+
+    <Fact>
+    Public Sub NEScourHoleDesign_PrintsTheComputedDimensions()
+        Dim f = frmNEScourHoleDesign1
+        f.Show()
+        Type(f.txtDesignQ, "140")
+        Type(f.txtTailWaterDepth, "1.8")
+        Type(f.txtNEScourHoleCulvertDiam, "4")
+        f.cmdCompute.PerformClick()
+
+        Dim text = PrintAndRead(WhatToPrint.NEScourHoleDesign)
+
+        Assert.Contains("NE SCOUR HOLE DESIGN", text)
+        Assert.Matches("140\s+1\.8\s+4", text)
+        Assert.Contains(f.lblADim1.Text, text)
+        Assert.Contains(f.lblD50Calc.Text, text)
+    End Sub
+
+    <Fact>
+    Public Sub DesignQTable_PrintsTheTypedQsAndMethod()
+        Dim f = frmDesignQTable1
+        f.Show()
+        DesignQTableDT.Rows(4)("Q") = "1234"
+        Type(f.txtDesignQTableMethod, "Regional regression, 2019")
+
+        Dim text = PrintAndRead(WhatToPrint.DesignQTable)
+
+        Assert.Contains("DESIGN Q TABLE", text)
+        Assert.Matches("50\s+1234", text)
+        Assert.Contains("Regional regression, 2019", text)
+    End Sub
+
+    <Fact>
+    Public Sub QDepthTable_PrintsTheComputedDepth()
+        TypeCrossSection()
+        Dim f = frmTailwaterQDepth1
+        f.Show()
+        f.RaBtnGivenQ.Checked = True
+        TWQDepthDT.Rows.Clear()
+        Dim row = TWQDepthDT.NewRow
+        row("Q") = "150"
+        TWQDepthDT.Rows.Add(row)
+        f.btnCompute.PerformClick()
+
+        Dim text = PrintAndRead(WhatToPrint.QDepthCalcTable)
+
+        Assert.Contains("TAILWATER: Q-DEPTH", text)
+        Assert.Matches(RowPattern(f.dgvTailwaterQDepth, 0), text)
+    End Sub
+
+End Class
