@@ -22,6 +22,9 @@ Public Class frmHEC14RiprapBasinDesign
         ' StartPosition is Manual, so this places the form at 10,10 on every load.
         Me.Left = 10
         Me.Top = 10
+        ' Mono rebinds the grid when its window is first created, which drops the captions and
+        ' alignments set at start-up, so they are set again here.
+        LinkHec14ResultsDataTableToFormGrid()
     End Sub
 
     ''' <summary>

@@ -906,7 +906,7 @@ Partial Class frmNEPlungeBasinDesign
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoScroll = True
         Me.AutoScrollMargin = New System.Drawing.Size(5, 5)
-        Me.ClientSize = New System.Drawing.Size(1048, 655)
+        Me.ClientSize = New System.Drawing.Size(1048, 700)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.btnPrint)
         Me.Controls.Add(Me.cmdCompute)

@@ -27,6 +27,9 @@ Module modConcretePipeArch
 
         ' The grid columns are generated from the table in table order, so the column index ic
         ' refers to the same column in both.
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmNORNETIAStandardDesigns1.dgvConcretePipeArch.Handle
         frmNORNETIAStandardDesigns1.dgvConcretePipeArch.DataSource = NORNETIAStandardDesignsForConcretePipeArchDT
         'Set grid column names format etc.
         For ic As Integer = 0 To NORNETIAStandardDesignsForConcretePipeArchDT.Columns.Count - 1

@@ -217,6 +217,9 @@ Module modCorrugatedMetalPipe
     ''' and sorting is turned off so row numbers stay in step with the saved file.
     ''' </summary>
     Public Sub LinkNORNETIAStandardDesignsForCorrugatedPipeDTtoFormGrid()
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmNORNETIAStandardDesigns1.dgvCorrugatedMetalPipe.Handle
         frmNORNETIAStandardDesigns1.dgvCorrugatedMetalPipe.DataSource = NORNETIAStandardDesignsForCorrugatedMetalPipeDT
         For mcol As Integer = 0 To NORNETIAStandardDesignsForCorrugatedMetalPipeDT.Columns.Count - 1
             frmNORNETIAStandardDesigns1.dgvCorrugatedMetalPipe.Columns(mcol).HeaderText = NORNETIAStandardDesignsForCorrugatedMetalPipeDT.Columns(mcol).Caption

@@ -87,13 +87,13 @@ Module modDropInletDesign
 
         DropInletRCBoxBarrelDesignDT = CreateResultsDT("DropInletRCBoxBarrelDesign",
             {"NumberOfBarrels", "WidthFt", "HeightFt", "HeadwaterElevationFt", "HeadLossFt", "MinimumWeirWidthFt", "MinimumWeirLengthFt"},
-            {"Number" & nl & "of" & nl & "Barrels", " " & nl & "Width" & nl & "(feet)", " " & nl & "Height" & nl & "(feet)",
+            {"Number" & nl & "of" & nl & "Barrels", "Barrel" & nl & "Width" & nl & "(feet)", "Barrel" & nl & "Height" & nl & "(feet)",
              "Headwater" & nl & "Elevation" & nl & "(feet)", "Head" & nl & "Loss" & nl & "(feet)",
              "Minimum" & nl & "Weir Width" & nl & "(feet)", "Minimum" & nl & "Weir Length" & nl & "(feet)"})
 
         DropInletRCPipeBarrelDesignDT = CreateResultsDT("DropInletRCPipeBarrelDesign",
             {"DiameterInches", "HeadwaterElevationFt", "HeadLossFt", "MinimumWeirWidthFt", "MinimumWeirLengthFt"},
-            {" " & nl & "Diameter" & nl & "(inches)", "Headwater" & nl & "Elevation" & nl & "(feet)", "Head" & nl & "Loss" & nl & "(feet)",
+            {"Pipe" & nl & "Diameter" & nl & "(inches)", "Headwater" & nl & "Elevation" & nl & "(feet)", "Head" & nl & "Loss" & nl & "(feet)",
              "Minimum" & nl & "Weir Width" & nl & "(feet)", "Minimum" & nl & "Weir Length" & nl & "(feet)"})
     End Sub
 
@@ -134,22 +134,32 @@ Module modDropInletDesign
     End Sub
 
     ''' <summary>
-    ''' Grid column i is taken to be table column i, which holds while the grid generates its
-    ''' columns from the table.
+    ''' The grid columns are made here from the table columns, so their captions stay when the
+    ''' grid binds again.
     ''' </summary>
     Private Sub LinkDTToFormGrid(ByVal dgv As DataGridView, ByVal dt As DataTable)
-        ' Mono's DataGridView throws in CalculateColumnCellWidth when DataSource is set on an
-        ' AllCells grid that shows the new-row line, so autosize is off while binding.
+        ' Mono's DataGridView binds again when its handle is created, which rebuilds generated
+        ' columns without their captions, and throws in CalculateColumnCellWidth when a column is
+        ' added to an AllCells grid that shows the new-row line. So columns are not generated,
+        ' and autosize is off while they are added.
         dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
+        dgv.AutoGenerateColumns = False
+        For Each DatCol As DataColumn In dt.Columns
+            Dim GridCol As DataGridViewColumn
+            If DatCol.DataType Is System.Type.GetType("System.Boolean") Then
+                GridCol = New DataGridViewCheckBoxColumn()
+            Else
+                GridCol = New DataGridViewTextBoxColumn()
+            End If
+            GridCol.DataPropertyName = DatCol.ColumnName
+            GridCol.HeaderText = DatCol.Caption
+            GridCol.SortMode = DataGridViewColumnSortMode.NotSortable
+            GridCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            GridCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+            dgv.Columns.Add(GridCol)
+        Next
         dgv.DataSource = dt
         dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
-
-        For i As Integer = 0 To dt.Columns.Count - 1
-            dgv.Columns(i).HeaderText = dt.Columns(i).Caption
-            dgv.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
-            dgv.Columns(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-            dgv.Columns(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-        Next
     End Sub
 
     Public Sub CreateDropInletParametersDT()

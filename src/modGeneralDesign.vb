@@ -338,6 +338,9 @@ Module modGeneralDesign
     ''' </summary>
     Public Sub LinkGeneralCulvertResultsDataTableToFormGrid()
         Dim i As Integer
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmGeneralDesign1.dgvGeneralCulvertResults.Handle
         frmGeneralDesign1.dgvGeneralCulvertResults.DataSource = GeneralDesignResultsDataTable
 
         For i = 0 To GeneralDesignResultsDataTable.Columns.Count - 1

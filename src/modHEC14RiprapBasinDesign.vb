@@ -239,6 +239,9 @@ Module modHEC14RiprapBasinDesign
     Public Sub LinkHec14ResultsDataTableToFormGrid()
         Dim i As Integer
 
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmHEC14RiprapBasinDesign1.dgvResults.Handle
         frmHEC14RiprapBasinDesign1.dgvResults.DataSource = Hec14DesignResultsDataTable
         '-----------------------------
         'Format Graph Table Headings

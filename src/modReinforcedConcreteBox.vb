@@ -299,6 +299,9 @@ Module modReinforcedConcreteBox
 
     Public Sub LinkNORNETIAStandardDesignsForConcreteBoxDTtoFormGrid()
 
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmNORNETIAStandardDesigns1.dgvConcreteBox.Handle
         frmNORNETIAStandardDesigns1.dgvConcreteBox.DataSource = NORNETIAStandardDesignsForConcreteBoxDT
         ' Assumes grid column i is table column i, which holds only while the grid generates its
         ' columns from this table.

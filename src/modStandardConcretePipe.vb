@@ -242,6 +242,9 @@ Module modStandardConcretePipe
         Dim i As Integer
         ' The loop below addresses grid columns by the table's column index, so grid columns must
         ' follow the table's order. frmNORNETIAStandardDesigns1 must already exist.
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmNORNETIAStandardDesigns1.dgvStandardConcretePipe.Handle
         frmNORNETIAStandardDesigns1.dgvStandardConcretePipe.DataSource = NORNETIAStandardDesignsForConcretePipeDT
 
         ' now add header names for each column

@@ -324,6 +324,9 @@ Module modSteelPipeArch
     End Sub
     Public Sub LinkNORNETIAStandardDesignsForSteelPipeArchDTtoFormGrid()
         With frmNORNETIAStandardDesigns1.dgvSteelPipeArch
+            ' Mono binds a grid again when its handle is made, which drops the captions set
+            ' below, so the handle is made first.
+            Dim gridHandle As IntPtr = .Handle
             .DataSource = NORNETIAStandardDesignsForSteelPipeArchDT
 
             For i As Integer = 0 To NORNETIAStandardDesignsForSteelPipeArchDT.Columns.Count - 1

@@ -304,6 +304,9 @@ Module modSteelPipeArch2
         NORNETIAStandardDesignsForSteelPipeArch2DT.Columns.Add(col)
     End Sub
     Public Sub LinkNORNETIAStandardDesignsForSteelPipeArch2DTtoFormGrid()
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmNORNETIAStandardDesigns1.dgvSteelPipeArch2.Handle
         frmNORNETIAStandardDesigns1.dgvSteelPipeArch2.DataSource = NORNETIAStandardDesignsForSteelPipeArch2DT
         ' Grid columns are taken to be in the same order as the table columns. The caption
         ' replaces the column name as the header. Sorting is turned off so grid rows keep the

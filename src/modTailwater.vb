@@ -45,6 +45,9 @@ Module modTailwater
     ''' </summary>
     Public Sub LinkTWTabletoFormGrid()
         'Link to Form Grid
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmTailwaterXSection1.dgTWXSection.Handle
         frmTailwaterXSection1.dgTWXSection.DataSource = TWDataTable
         Dim i As Integer
         For i = 0 To TWDataTable.Columns.Count - 1

@@ -73,6 +73,9 @@ Public TWQDepthDT As DataTable
 
         tmpDT = TWQDepthDT  'TailWaterQDepthDataTable
 
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmTailwaterQDepth1.dgvTailwaterQDepth.Handle
         frmTailwaterQDepth1.dgvTailwaterQDepth.DataSource = tmpDT
 
         ' Assumes the grid generated its columns from the table in the same order, so index iCol

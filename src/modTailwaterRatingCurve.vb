@@ -164,6 +164,9 @@ Module modTailwaterRatingCurve
 
         tmpDT = TWRatingCurveDT
 
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmTailWaterRatingCurve1.dgvTailwaterRatingCurve.Handle
         frmTailWaterRatingCurve1.dgvTailwaterRatingCurve.DataSource = tmpDT
         For iCol = 0 To TWRatingCurveDT.Columns.Count - 1
             frmTailWaterRatingCurve1.dgvTailwaterRatingCurve.Columns(iCol).HeaderText = TWRatingCurveDT.Columns(iCol).Caption

@@ -427,6 +427,9 @@ Module modTaperedInletDesign
     Public Sub LinkTaperedInletDesignstoFormGrid()
 
         'in frmTaperedInletDesign
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmTaperedInletDesign1.dgvTaperedInletDesign.Handle
         frmTaperedInletDesign1.dgvTaperedInletDesign.DataSource = TaperedInletDesignResultsDT
 
         'set the label on the grid

@@ -311,6 +311,9 @@ Module modZallerelRunOffChart
         ZallerelRunoffChartDT.Columns.Add(C)
     End Sub
     Public Sub LinkZallerelRunoffChartTabletoFormGrid()
+        ' Mono binds a grid again when its handle is made, which drops the captions set
+        ' below, so the handle is made first.
+        Dim gridHandle As IntPtr = frmZallerelRunoffChart1.dgvZallerelRunoffChart.Handle
         frmZallerelRunoffChart1.dgvZallerelRunoffChart.DataSource = ZallerelRunoffChartDT
         For i As Integer = 0 To frmZallerelRunoffChart1.dgvZallerelRunoffChart.Columns.Count - 1
             frmZallerelRunoffChart1.dgvZallerelRunoffChart.Columns(i).HeaderText = ZallerelRunoffChartDT.Columns(i).Caption

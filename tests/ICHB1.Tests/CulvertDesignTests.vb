@@ -92,7 +92,7 @@ Public Class CulvertDesignTests
             Dim h = Num(r.Cells("InletHfeet").Value)
             Assert.Equal("Single", r.Cells("NumberOfBarrels").Value.ToString())
             Assert.InRange(h, 0.0, 4.0)
-            ' H is the box inlet's head above its top for the whole Q.
+            ' H is the head above the box inlet's top; single barrels carry the whole Q.
             Dim hwd = BoxHWiD(400, w, ht, 0, CInt(p("Value5")), CDbl(p("Value1")), CDbl(p("Value2")),
                               CDbl(p("Value3")), CDbl(p("Value4")), False)
             Assert.Equal((hwd - 1) * ht, h, 0.006)
@@ -127,7 +127,8 @@ Public Class CulvertDesignTests
 
             Assert.Equal(1, f.dgvGeneralCulvertResults.Rows.Count)
             Dim r = f.dgvGeneralCulvertResults.Rows(0)
-            Dim sz = Function(i As Integer) GetStandardSizeFeet(ct, ss + 1, i)
+            Dim sz(4) As Double
+            For i = 0 To 4 : sz(i) = GetStandardSizeFeet(ct, ss + 1, i) : Next
             Dim qb = 120.0 / GetNumberOfStandardBarrels(ct, ss + 1)
             Dim n = CDbl(f.txtManningN.Text), ke = CDbl(f.txtKe.Text)
             Dim rise As Double, hl As Double, ho As Double

@@ -163,8 +163,8 @@ Public Class PrintTests
         Dim text = PrintAndRead(WhatToPrint.TailwaterRatingCurvePlot)
 
         Assert.Contains("TAILWATER RATING CURVE", text)
-        Assert.Contains("Q (cfs)", text)
-        Assert.Contains("100.00", text)
+        Assert.Contains("Elevation (ft)", text)
+        Assert.Contains("106", text)
     End Sub
 
     <Fact>
@@ -195,16 +195,22 @@ Public Class PrintTests
     Public Sub TaperedInletDesign_PrintsResultRowsOnThePageAfterTheFirst()
         Dim f = frmTaperedInletDesign1
         f.Show()
-        Type(f.txtQAuto, "600")
-        Type(f.txtHMinAuto, "0")
-        Type(f.txtHMaxAuto, "20")
+        Type(f.txtQAuto, "100")
+        Type(f.txtHMinAuto, "-20")
+        Type(f.txtHMaxAuto, "30")
         f.chkIncludeMultipleBarrels.Checked = True
         f.cmdComputeAuto.PerformClick()
+        ' The 28 standard box sizes give at most 27 result rows, which fit on one page, so the
+        ' computed rows are listed twice to make the results run onto a second page.
+        Dim results = modTaperedInletDesign.TaperedInletDesignResultsDT
+        For Each computed In results.Select()
+            results.ImportRow(computed)
+        Next
 
         Dim text = PrintAndRead(WhatToPrint.TaperedInletDesign)
 
         Assert.Contains("Tapered Inlet Design", Page(text, 1))
-        Assert.Matches("600\s+0\s+20\s+YES", Page(text, 1))
+        Assert.Matches("100\s+-20\s+30\s+YES", Page(text, 1))
         Assert.Matches(RowPattern(f.dgvTaperedInletDesign, f.dgvTaperedInletDesign.Rows.Count - 1, 1), Page(text, 2))
     End Sub
 

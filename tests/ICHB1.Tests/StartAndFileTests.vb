@@ -98,13 +98,17 @@ Public Class StartAndFileTests
         frmDropInletDesign1.radbtnComputeMinimumWeirWidths.Checked = True
     End Sub
 
+    Private Shared Function Named(box As TextBox) As String
+        Return box.FindForm().Name & "." & box.Name
+    End Function
+
     Private Shared Function Rows(dt As DataTable) As String
         Return String.Join(";", dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
     End Function
 
     ''' <summary>Everything FillEveryWindow sets, as one text, for comparing before and after.</summary>
     Private Shared Function Snapshot() As String
-        Return String.Join(vbLf, TextEntries().Select(Function(e) e.Box.Name & "=" & e.Box.Text.Trim)) & vbLf &
+        Return String.Join(vbLf, TextEntries().Select(Function(e) Named(e.Box) & "=" & e.Box.Text.Trim)) & vbLf &
             String.Join(vbLf, Rows(DesignQTailwaterDT), Rows(DesignQTableDT), Rows(TWDataTable), Rows(TWRatingCurveDT), Rows(TWQDepthDT), Rows(ZallerelRunoffChartDT),
                 frmGeneralDesign1.cmboCulvertType.SelectedIndex, frmGeneralDesign1.txtManningN.Text.Trim, frmTailwaterQDepth1.radbtnGivenDepth.Checked,
                 frmZallerelRunoffChart1.radbtnSpecify.Checked, frmZallerelRunoffChart1.cmboIRCLandUse.SelectedIndex, frmZallerelRunoffChart1.cmboIRCSlope.SelectedIndex,
@@ -146,7 +150,7 @@ Public Class StartAndFileTests
         FillEveryWindow()
         FileNew()
 
-        Assert.Empty(TextEntries().Where(Function(e) e.Box.Text <> "").Select(Function(e) e.Box.Name))
+        Assert.Empty(TextEntries().Where(Function(e) e.Box.Text <> "").Select(Function(e) Named(e.Box)))
         Assert.Equal("2|;5|;10|;25|;50|;100|;200|;500|", Rows(DesignQTableDT))
         For Each dt In {DesignQTailwaterDT, TWDataTable, TWRatingCurveDT, TWQDepthDT}
             Assert.Empty(dt.Rows)
@@ -183,6 +187,7 @@ Public Class StartAndFileTests
             Assert.True(HaveOpenFile)
             Assert.Equal("Zallerel Culvert Hydraulics V4.0 - " & Path.GetFileName(ichFile), MainForm.Text)
         Finally
+            FileNew()
             File.Delete(ichFile)
         End Try
     End Sub

@@ -10,6 +10,8 @@ Friend Module TestStart
 
     Friend Sub EnsureStarted()
         If started Then Return
+        ' An exception in a window's event goes to the test, not to a dialog that would block it.
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
         Global.ICHB1.My.MyProject.Forms.frmMain.Show()
         Application.DoEvents()
         started = True
