@@ -1,7 +1,7 @@
 Public Class frmHEC14RiprapBasinDesign
 
     Private DisableComboChaining As Boolean
-    Private DiableInletTypeChaining As Boolean
+    Private DisableInletTypeChaining As Boolean
 
     ' Filled by CheckThatHEC14RiprapBasinDesignDataIsValid and used by the compute that follows it.
     Private RipRap As modHEC14RiprapBasinDesign.cHec14RipRap
@@ -22,9 +22,6 @@ Public Class frmHEC14RiprapBasinDesign
         ' StartPosition is Manual, so this places the form at 10,10 on every load.
         Me.Left = 10
         Me.Top = 10
-        ' Mono rebinds the grid when its window is first created, which drops the captions and
-        ' alignments set at start-up, so they are set again here.
-        LinkHec14ResultsDataTableToFormGrid()
     End Sub
 
     ''' <summary>
@@ -89,12 +86,12 @@ Public Class frmHEC14RiprapBasinDesign
 
         ' The last selection fires cmboInletType_SelectedIndexChanged, which loads Ke for the new
         ' type.
-        DiableInletTypeChaining = True
+        DisableInletTypeChaining = True
         cmboInletType.Items.Clear()
         For Each inletdatarow As DataRow In InletsForACulverType(ct)
             cmboInletType.Items.Add(inletdatarow("Description"))
         Next
-        DiableInletTypeChaining = False
+        DisableInletTypeChaining = False
         cmboInletType.SelectedIndex = 0
 
         cmboEVTAZOStandardSizes.Items.Clear()
@@ -131,7 +128,7 @@ Public Class frmHEC14RiprapBasinDesign
 
     Private Sub cmboInletType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmboInletType.SelectedIndexChanged
 
-        If DiableInletTypeChaining Then Exit Sub
+        If DisableInletTypeChaining Then Exit Sub
         ' Both IDs are 1-based combo positions.
         txtKe.Text = KeValueForInlet(cmboCulvertType.SelectedIndex + 1, cmboInletType.SelectedIndex + 1)
 

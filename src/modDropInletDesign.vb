@@ -134,32 +134,24 @@ Module modDropInletDesign
     End Sub
 
     ''' <summary>
-    ''' The grid columns are made here from the table columns, so their captions stay when the
-    ''' grid binds again.
+    ''' Grid column i is table column i, which holds while the grid generates its columns from
+    ''' the table.
     ''' </summary>
     Private Sub LinkDTToFormGrid(ByVal dgv As DataGridView, ByVal dt As DataTable)
-        ' Mono's DataGridView binds again when its handle is created, which rebuilds generated
-        ' columns without their captions, and throws in CalculateColumnCellWidth when a column is
-        ' added to an AllCells grid that shows the new-row line. So columns are not generated,
-        ' and autosize is off while they are added.
+        ' Mono's DataGridView throws in CalculateColumnCellWidth when it binds an AllCells grid
+        ' that shows the new-row line (here, and again when its handle is made), so the table is
+        ' bound and the handle made with autosize off.
         dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
-        dgv.AutoGenerateColumns = False
-        For Each DatCol As DataColumn In dt.Columns
-            Dim GridCol As DataGridViewColumn
-            If DatCol.DataType Is System.Type.GetType("System.Boolean") Then
-                GridCol = New DataGridViewCheckBoxColumn()
-            Else
-                GridCol = New DataGridViewTextBoxColumn()
-            End If
-            GridCol.DataPropertyName = DatCol.ColumnName
-            GridCol.HeaderText = DatCol.Caption
-            GridCol.SortMode = DataGridViewColumnSortMode.NotSortable
-            GridCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-            GridCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-            dgv.Columns.Add(GridCol)
-        Next
         dgv.DataSource = dt
+        Dim gridHandle As IntPtr = dgv.Handle
         dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
+
+        For i As Integer = 0 To dt.Columns.Count - 1
+            dgv.Columns(i).HeaderText = dt.Columns(i).Caption
+            dgv.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
+            dgv.Columns(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            dgv.Columns(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+        Next
     End Sub
 
     Public Sub CreateDropInletParametersDT()

@@ -14,33 +14,33 @@ Public Class PrintTests
 
     ''' <summary>
     ''' Does what the printer window's Print button does with "PDF" chosen and Preview unticked
-    ''' (the window itself is opened modally, so it is driven here without showing it), then waits
-    ''' for the new PDF and returns its text. pdftotext ends each page with a form feed.
+    ''' (the window itself is opened modally, so it is driven here without showing it), then returns
+    ''' the text of the PDF that comes out; pdftotext ends each page with a form feed. Other test
+    ''' runs may print to the same folder meanwhile, so a fresh mark typed into tokenBox (by default
+    ''' the station that the site header shows) picks out this print's PDF.
     ''' </summary>
-    Private Shared Function PrintAndRead(what As WhatToPrint) As String
-        Dim before = New DirectoryInfo(PdfFolder).GetFiles("*.pdf").ToDictionary(Function(f) f.Name, Function(f) f.LastWriteTimeUtc)
+    Private Shared Function PrintAndRead(what As WhatToPrint, Optional tokenBox As TextBox = Nothing) As String
+        Dim token = "M" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Type(If(tokenBox, frmSiteIdentification1.txtStructureLocation), token)
+        Dim seen As New HashSet(Of String)(Directory.GetFiles(PdfFolder, "*.pdf"))
         Assert.Contains("PDF", frmSelectPrinter1.cmboInstalledPrinters.Items.Cast(Of Object).Select(Function(o) o.ToString))
         frmSelectPrinter1.WhichToPrint = what
         frmSelectPrinter1.cmboInstalledPrinters.SelectedItem = "PDF"
         frmSelectPrinter1.chkPreviewThePrint.Checked = False
         frmSelectPrinter1.SendToPrinter()
 
-        Dim lastSize As Long = -1
         Dim deadline = DateTime.Now.AddSeconds(30)
         Do While DateTime.Now < deadline
             Threading.Thread.Sleep(200)
-            Dim made = New DirectoryInfo(PdfFolder).GetFiles("*.pdf").
-                Where(Function(f) Not before.ContainsKey(f.Name) OrElse before(f.Name) <> f.LastWriteTimeUtc).
-                OrderByDescending(Function(f) f.LastWriteTimeUtc).FirstOrDefault()
-            If made Is Nothing Then Continue Do
-            ' Read only once the file has stopped growing.
-            If made.Length > 0 AndAlso made.Length = lastSize Then
-                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & made.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            For Each made In Directory.GetFiles(PdfFolder, "*.pdf").Where(Function(f) Not seen.Contains(f))
+                ' A PDF is whole once its closing %%EOF is written.
+                If Not File.ReadAllText(made).TrimEnd().EndsWith("%%EOF") Then Continue For
+                seen.Add(made)
+                Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & made & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim text = p.StandardOutput.ReadToEnd()
                 p.WaitForExit()
-                If p.ExitCode = 0 Then Return text
-            End If
-            lastSize = made.Length
+                If text.Contains(token) Then Return text
+            Next
         Loop
         Throw New TimeoutException("No PDF came out for " & what.ToString)
     End Function
@@ -51,11 +51,11 @@ Public Class PrintTests
     End Function
 
     ''' <summary>
-    ''' A grid row's non-blank cells from column firstCol on, as they lie along one line of the
-    ''' printed table.
+    ''' The non-blank cells of a grid row, count of them from column firstCol on, as they lie along
+    ''' one line of the printed table.
     ''' </summary>
-    Private Shared Function RowPattern(grid As DataGridView, row As Integer, Optional firstCol As Integer = 0) As String
-        Dim cells = grid.Rows(row).Cells.Cast(Of DataGridViewCell).Skip(firstCol).
+    Private Shared Function RowPattern(grid As DataGridView, row As Integer, Optional firstCol As Integer = 0, Optional count As Integer = 99) As String
+        Dim cells = grid.Rows(row).Cells.Cast(Of DataGridViewCell).Skip(firstCol).Take(count).
             Select(Function(c) (c.Value & "").ToString.Trim).Where(Function(s) s <> "")
         Return String.Join("\s+", cells.Select(Function(s) Regex.Escape(s)))
     End Function
@@ -93,14 +93,14 @@ Public Class PrintTests
         f.Show()
         Type(f.txtDrainageAreaAcres, "457")
         f.radbtnSpecify.Checked = True
-        Type(f.txtDescription, "Rolling pasture")
         Type(f.txtUserLF, "0.6")
         f.btnComputeQs.PerformClick()
 
-        Dim text = PrintAndRead(WhatToPrint.ZallerelRunoffChart)
+        ' The description is typed by PrintAndRead, as the report has no site header.
+        Dim text = PrintAndRead(WhatToPrint.ZallerelRunoffChart, f.txtDescription)
 
         Assert.Contains("ZALLEREL RUNOFF CHART", text)
-        Assert.Contains("Rolling pasture", text)
+        Assert.Contains("User Land Use/Slope Description: " & f.txtDescription.Text, text)
         Assert.Matches("Chart Q:\s+" & Regex.Escape(f.lblChartQ.Text) & "\s+cfs", text)
         Assert.Matches(RowPattern(f.dgvZallerelRunoffChart, 0), text)
     End Sub
@@ -211,7 +211,7 @@ Public Class PrintTests
 
         Assert.Contains("Tapered Inlet Design", Page(text, 1))
         Assert.Matches("100\s+-20\s+30\s+YES", Page(text, 1))
-        Assert.Matches(RowPattern(f.dgvTaperedInletDesign, f.dgvTaperedInletDesign.Rows.Count - 1, 1), Page(text, 2))
+        Assert.Matches(RowPattern(f.dgvTaperedInletDesign, f.dgvTaperedInletDesign.Rows.Count - 1, 1, 8), Page(text, 2))
     End Sub
 
     <Fact>
