@@ -27,8 +27,9 @@ Public Class frmSelectPrinter
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        ' Hide keeps the form instance for reuse.
-        Me.Hide()
+        ' Hide keeps the form instance for reuse. Under Mono, Hide does not end ShowDialog; a
+        ' DialogResult hides the dialog and ends it there too.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -102,7 +103,7 @@ Public Class frmSelectPrinter
 
         ' With preview on, the dialog stays open so the user can print after looking; it is hidden
         ' only after a direct print.
-        If bPreview = False Then Me.Hide()
+        If bPreview = False Then Me.DialogResult = DialogResult.OK
 
     End Sub
 

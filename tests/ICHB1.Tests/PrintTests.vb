@@ -17,10 +17,11 @@ Public Class PrintTests
     ''' (the window itself is opened modally, so it is driven here without showing it), then returns
     ''' the text of the PDF that comes out; pdftotext ends each page with a form feed. Other test
     ''' runs may print to the same folder meanwhile, so a fresh mark typed into tokenBox (by default
-    ''' the station that the site header shows) picks out this print's PDF.
+    ''' the station that the site header shows; upper case, as the font joins ff into one glyph)
+    ''' picks out this print's PDF.
     ''' </summary>
     Private Shared Function PrintAndRead(what As WhatToPrint, Optional tokenBox As TextBox = Nothing) As String
-        Dim token = "M" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim token = "M" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
         Type(If(tokenBox, frmSiteIdentification1.txtStructureLocation), token)
         Dim seen As New HashSet(Of String)(Directory.GetFiles(PdfFolder, "*.pdf"))
         Assert.Contains("PDF", frmSelectPrinter1.cmboInstalledPrinters.Items.Cast(Of Object).Select(Function(o) o.ToString))
@@ -51,13 +52,13 @@ Public Class PrintTests
     End Function
 
     ''' <summary>
-    ''' The non-blank cells of a grid row, count of them from column firstCol on, as they lie along
-    ''' one line of the printed table.
+    ''' The words in count cells of a grid row from column firstCol on, as they lie along one line of
+    ''' the printed table.
     ''' </summary>
     Private Shared Function RowPattern(grid As DataGridView, row As Integer, Optional firstCol As Integer = 0, Optional count As Integer = 99) As String
-        Dim cells = grid.Rows(row).Cells.Cast(Of DataGridViewCell).Skip(firstCol).Take(count).
-            Select(Function(c) (c.Value & "").ToString.Trim).Where(Function(s) s <> "")
-        Return String.Join("\s+", cells.Select(Function(s) Regex.Escape(s)))
+        Dim words = grid.Rows(row).Cells.Cast(Of DataGridViewCell).Skip(firstCol).Take(count).
+            SelectMany(Function(c) Convert.ToString(c.Value).Split(" "c)).Where(Function(w) w <> "")
+        Return String.Join("\s+", words.Select(Function(w) Regex.Escape(w)))
     End Function
 
     ''' <summary>Types a trapezoidal channel into the tailwater cross-section window.</summary>
@@ -257,7 +258,7 @@ Public Class PrintTests
     Public Sub DesignQTable_PrintsTheTypedQsAndMethod()
         Dim f = frmDesignQTable1
         f.Show()
-        DesignQTableDT.Rows(4)("Q") = "1234"
+        DesignQTableDT.Select("ReturnPeriod = '50'")(0)("Q") = "1234"
         Type(f.txtDesignQTableMethod, "Regional regression, 2019")
 
         Dim text = PrintAndRead(WhatToPrint.DesignQTable)
@@ -283,6 +284,80 @@ Public Class PrintTests
 
         Assert.Contains("TAILWATER: Q-DEPTH", text)
         Assert.Matches(RowPattern(f.dgvTailwaterQDepth, 0), text)
+    End Sub
+
+    <Fact>
+    Public Sub DropInletDesign_PrintsTheBarrelDesigns()
+        Dim f = frmDropInletDesign1
+        f.Show()
+        Type(f.txtDesignQ, "100")
+        Type(f.txtAllowableHeadwaterElevation, "110")
+        Type(f.txtWeirElevation, "108")
+        Type(f.txtBarrelInletElevation, "100")
+        Type(f.txtBarrelOutletElevation, "99")
+        Type(f.txtBarrelLength, "100")
+        Type(f.txtTailwaterDepth, "2")
+        f.chkIncludeMultipleBarrels.Checked = False
+        f.btnComputeBarrels.PerformClick()
+
+        Dim text = PrintAndRead(WhatToPrint.DropInletDesign)
+
+        Assert.Contains("Drop Inlet Design", text)
+        Assert.Matches("Q \(ft\^3/s\)\s+100\s", text)
+        Assert.Matches("Total Weir Length\(ft\):\s+" & Regex.Escape(f.lblBarrelWeirLength.Text), text)
+        Assert.Matches(RowPattern(f.dgvConcreteBox, 0, 1), text)
+    End Sub
+
+    <Fact>
+    Public Sub NEPlungeBasinDesign_PrintsTheBasin()
+        Dim f = frmNEPlungeBasinDesign1
+        f.Show()
+        ' A 4 ft by 4 ft box, level and with its outlet under water, so the exit velocity is Q / 16.
+        f.cmboCulvertType.SelectedIndex = Enumerable.Range(0, CulvertTypesDT.Rows.Count).First(Function(i) CInt(GetCulvertTypesDataRow(i + 1)("ShapeNum")) = 2)
+        f.radbtnEnterBarrelSize.Checked = True
+        f.cmboNumberOfBarrels.SelectedIndex = 0
+        Dim size = If(GetCulvertDisplayUnitsNum(f.cmboCulvertType.SelectedIndex + 1) = 1, "48", "4")
+        Type(f.txtSize1, size)
+        Type(f.txtSize2, size)
+        Type(f.txtInletInvertElevation, "100")
+        Type(f.txtOutletInvertElevation, "100")
+        Type(f.txtCulvertBarrelLength, "60")
+        Type(f.txtDesignQ, "250")
+        Type(f.txtTailwaterDepth, "5")
+        f.cmdCompute.PerformClick()
+        Assert.Equal("15.63", f.lblExitVelocity.Text)
+
+        Dim text = PrintAndRead(WhatToPrint.NEPlungeBasinDesign)
+
+        Assert.Contains("NE PLUNGE BASIN DESIGN", text)
+        Assert.Matches("250\s+5\s", text)
+        Assert.Matches(Regex.Escape(f.lblEquivalentPipeDiameter.Text) & "\s+" & f.lblDesignPipeDiameter.Text & "\s+15\.63", text)
+        Assert.Matches("Total Length \(ft\)\s+" & Regex.Escape(f.lblTotalLength.Text), text)
+    End Sub
+
+    <Fact>
+    Public Sub HEC14RiprapBasinDesign_PrintsTheBasinAndItsRiprap()
+        Dim f = frmHEC14RiprapBasinDesign1
+        f.Show()
+        ' A 36 inch concrete pipe (culvert type 2) on a 1 % slope.
+        f.cmboCulvertType.SelectedIndex = 1
+        f.radbtnEnterBarrelSize.Checked = True
+        f.cmboNumberOfBarrels.SelectedIndex = 0
+        Type(f.txtSize1, If(GetCulvertDisplayUnitsNum(2) = 1, "36", "3"))
+        Type(f.txtManningN, "0.012")
+        Type(f.txtInletInvertElevation, "101")
+        Type(f.txtOutletInvertElevation, "100")
+        Type(f.txtCulvertBarrelLength, "100")
+        Type(f.txtDesignQ, "50")
+        Type(f.txtTailwaterDepth, "1")
+        f.btnCompute.PerformClick()
+        Assert.NotEqual("", f.lblCalculatedRiprapSize.Text)
+
+        Dim text = PrintAndRead(WhatToPrint.HEC14RiprapBasinDesign)
+
+        Assert.Contains("HEC-14 RIPRAP BASIN DESIGN", text)
+        Assert.Matches("Calculated Riprap Size D50 \(ft\)\s+" & Regex.Escape(f.lblCalculatedRiprapSize.Text), text)
+        Assert.Matches(RowPattern(f.dgvResults, 2), text)
     End Sub
 
 End Class

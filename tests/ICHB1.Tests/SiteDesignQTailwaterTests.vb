@@ -75,6 +75,7 @@ Public Class SiteDesignQTailwaterTests
             TestStart.Type(boxes(i), "entry " & i)
         Next
         f.Close()
+        Assert.False(f.IsDisposed)
         Assert.False(f.Visible)
         MainForm.IdentificationToolStripMenuItem.PerformClick()
         Assert.Same(f, frmSiteIdentification1)
@@ -133,8 +134,10 @@ Public Class SiteDesignQTailwaterTests
         MainForm.ChannelCrossSectionToolStripMenuItem.PerformClick()
         Dim f = frmTailwaterXSection1
         SetSection("", "", "", "40,110,")
-        ' Mono's grid, once shown, can miss rows added to its table and commit blank ones of its
-        ' own when the current cell moves; linking it afresh, as start-up does, puts it in step.
+        ' Mono's grid starts a new-row edit when a row goes into its empty table and later commits
+        ' it as a blank row; dropping that edit and linking the grid afresh, as start-up does, puts
+        ' it in step with the table.
+        CType(f.dgTWXSection.BindingContext(TWDataTable), CurrencyManager).CancelCurrentEdit()
         f.dgTWXSection.DataSource = Nothing
         LinkTWTabletoFormGrid()
 
