@@ -61,6 +61,15 @@ Public Class PrintTests
         Return String.Join("\s+", words.Select(Function(w) Regex.Escape(w)))
     End Function
 
+    ''' <summary>
+    ''' Chooses a culvert type, passing through another first so that the choice always reloads the
+    ''' type's Manning n, inlets with their Ke, and sizes, whatever an earlier test left there.
+    ''' </summary>
+    Private Shared Sub ChooseCulvertType(combo As ComboBox, index As Integer)
+        combo.SelectedIndex = If(index = 0, 1, 0)
+        combo.SelectedIndex = index
+    End Sub
+
     ''' <summary>Types a trapezoidal channel into the tailwater cross-section window.</summary>
     Private Shared Sub TypeCrossSection()
         frmTailwaterXSection1.Show()
@@ -219,7 +228,7 @@ Public Class PrintTests
     Public Sub GeneralCulvertDesign_PrintsTheComputedHeadwater()
         Dim f = frmGeneralDesign1
         f.Show()
-        f.cmboCulvertType.SelectedIndex = 0
+        ChooseCulvertType(f.cmboCulvertType, 0)
         f.radbtnStandardSize.Checked = True
         DesignQTailwaterDT.Rows.Clear()
         DesignQTailwaterDT.Rows.Add(True, "50", "180", "2.5")
@@ -313,7 +322,7 @@ Public Class PrintTests
         Dim f = frmNEPlungeBasinDesign1
         f.Show()
         ' A 4 ft by 4 ft box, level and with its outlet under water, so the exit velocity is Q / 16.
-        f.cmboCulvertType.SelectedIndex = Enumerable.Range(0, CulvertTypesDT.Rows.Count).First(Function(i) CInt(GetCulvertTypesDataRow(i + 1)("ShapeNum")) = 2)
+        ChooseCulvertType(f.cmboCulvertType, Enumerable.Range(0, CulvertTypesDT.Rows.Count).First(Function(i) CInt(GetCulvertTypesDataRow(i + 1)("ShapeNum")) = 2))
         f.radbtnEnterBarrelSize.Checked = True
         f.cmboNumberOfBarrels.SelectedIndex = 0
         Dim size = If(GetCulvertDisplayUnitsNum(f.cmboCulvertType.SelectedIndex + 1) = 1, "48", "4")
@@ -340,7 +349,7 @@ Public Class PrintTests
         Dim f = frmHEC14RiprapBasinDesign1
         f.Show()
         ' A 36 inch concrete pipe (culvert type 2) on a 1 % slope.
-        f.cmboCulvertType.SelectedIndex = 1
+        ChooseCulvertType(f.cmboCulvertType, 1)
         f.radbtnEnterBarrelSize.Checked = True
         f.cmboNumberOfBarrels.SelectedIndex = 0
         Type(f.txtSize1, If(GetCulvertDisplayUnitsNum(2) = 1, "36", "3"))

@@ -45,6 +45,17 @@ Public Class SiteDesignQTailwaterTests
         dg.Rows(row).Cells(0).Selected = True
     End Sub
 
+    ''' <summary>
+    ''' Mono's grid starts a new-row edit when rows go into its empty table and later commits it as
+    ''' blank rows; dropping that edit and linking the grid afresh, as start-up does, puts the grid
+    ''' in step with the table before its selection picks the row to paste or insert at.
+    ''' </summary>
+    Private Shared Sub Relink(dg As DataGridView, table As DataTable, link As Action)
+        CType(dg.BindingContext(table), CurrencyManager).CancelCurrentEdit()
+        dg.DataSource = Nothing
+        link()
+    End Sub
+
     ''' <summary>Answers the modal Insert Rows dialog, once it is up, as a user would.</summary>
     Private Shared Sub AnswerInsertRows(count As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -110,6 +121,7 @@ Public Class SiteDesignQTailwaterTests
         MainForm.DesignQTableToolStripMenuItem.PerformClick()
         Dim dg = frmDesignQTable1.dgDesignQTable
         ResetDesignQTableOnFileOpenOrFileNew()
+        Relink(dg, DesignQTableDT, AddressOf LinkDesignQTableToFormGrid)
 
         ' The grid's context menu items Paste and Insert Rows.
         SelectRow(dg, 1)
@@ -134,12 +146,7 @@ Public Class SiteDesignQTailwaterTests
         MainForm.ChannelCrossSectionToolStripMenuItem.PerformClick()
         Dim f = frmTailwaterXSection1
         SetSection("", "", "", "40,110,")
-        ' Mono's grid starts a new-row edit when a row goes into its empty table and later commits
-        ' it as a blank row; dropping that edit and linking the grid afresh, as start-up does, puts
-        ' it in step with the table.
-        CType(f.dgTWXSection.BindingContext(TWDataTable), CurrencyManager).CancelCurrentEdit()
-        f.dgTWXSection.DataSource = Nothing
-        LinkTWTabletoFormGrid()
+        Relink(f.dgTWXSection, TWDataTable, AddressOf LinkTWTabletoFormGrid)
 
         ' The grid's context menu items Paste and Insert Rows (the Paste button is hidden).
         SelectRow(f.dgTWXSection, 0)
@@ -196,6 +203,7 @@ Public Class SiteDesignQTailwaterTests
         Dim file = Path.Combine(Path.GetTempPath(), "ttw_ratingcurve.txt")
         ExportTheRatingCurveTable(file)
         Dim lines = IO.File.ReadAllLines(file)
+        IO.File.Delete(file)
         Assert.Contains("TAILWATER RATING CURVE TABLE", lines)
         Assert.Contains("Step Size (ft):, 3", lines)
         Assert.Contains("(feet), (feet), (ft^3/s), (ft/s), (ft^2), (ft^3/s)", lines)
