@@ -48,28 +48,7 @@ Public Class frmNEPlungeBasinDesign
     ''' The culvert type goes first, because selecting it reloads the inlet and size combos.
     ''' </summary>
     Public Sub SetCulvertInletSize(tmpint1 As Integer, tmpint2 As Integer, tmpint3 As Integer)
-
-        Dim indexnum As Integer
-
-        indexnum = tmpint1 - 1
-        If indexnum >= 0 And indexnum <= cmboCulvertType.Items.Count - 1 Then
-            cmboCulvertType.SelectedIndex = indexnum
-        End If
-
-        indexnum = tmpint2 - 1
-        If OlderThanVersion3 Then
-            indexnum = GetNewInletIDNumFromOldInletIDNum(tmpint2) - 1
-        End If
-
-        If indexnum >= 0 And indexnum <= cmboInletType.Items.Count - 1 Then
-            cmboInletType.SelectedIndex = indexnum
-        End If
-
-        indexnum = tmpint3 - 1
-        If indexnum >= 0 And indexnum <= cmboEVTAZOStandardSizes.Items.Count - 1 Then
-            cmboEVTAZOStandardSizes.SelectedIndex = indexnum
-        End If
-
+        SelectCulvertInletSize(cmboCulvertType, cmboInletType, cmboEVTAZOStandardSizes, tmpint1, tmpint2, tmpint3)
     End Sub
 
     Private Sub cmboCulvertType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmboCulvertType.SelectedIndexChanged

@@ -2017,4 +2017,34 @@ Top:
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Selects a window's culvert type, inlet and standard size from their 1-based IDs, as
+    ''' frmGeneralDesign.SetCulvertInletSize does; any ID outside its combo leaves that selection
+    ''' unchanged. The culvert type goes first, because selecting it reloads the other two combos.
+    ''' </summary>
+    Public Sub SelectCulvertInletSize(cmboCulvertType As ComboBox, cmboInletType As ComboBox, cmboEVTAZOStandardSizes As ComboBox,
+                                      tmpint1 As Integer, tmpint2 As Integer, tmpint3 As Integer)
+
+        Dim indexnum As Integer
+
+        indexnum = tmpint1 - 1
+        If indexnum >= 0 And indexnum <= cmboCulvertType.Items.Count - 1 Then
+            cmboCulvertType.SelectedIndex = indexnum
+        End If
+
+        indexnum = tmpint2 - 1
+        If OlderThanVersion3 Then
+            indexnum = GetNewInletIDNumFromOldInletIDNum(tmpint2) - 1
+        End If
+
+        If indexnum >= 0 And indexnum <= cmboInletType.Items.Count - 1 Then
+            cmboInletType.SelectedIndex = indexnum
+        End If
+
+        indexnum = tmpint3 - 1
+        If indexnum >= 0 And indexnum <= cmboEVTAZOStandardSizes.Items.Count - 1 Then
+            cmboEVTAZOStandardSizes.SelectedIndex = indexnum
+        End If
+
+    End Sub
 End Module
