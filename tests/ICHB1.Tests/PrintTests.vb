@@ -142,14 +142,20 @@ Public Class PrintTests
         Assert.Contains("LOB", text)
     End Sub
 
-    <Fact>
-    Public Sub TailwaterRatingCurveTable_PrintsTheComputedRows()
+    ''' <summary>The rating curve window computed at a 0.75 ft step on the typed cross-section.</summary>
+    Private Shared Function ComputeRatingCurve() As frmTailWaterRatingCurve
         TypeCrossSection()
         Dim f = frmTailWaterRatingCurve1
         f.Show()
         Type(f.txtTWRatingCurveStepSize, "0.75")
         f.btnComputePlotRatingCurve.PerformClick()
         Assert.True(f.HasPlotDone)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub TailwaterRatingCurveTable_PrintsTheComputedRows()
+        Dim f = ComputeRatingCurve()
 
         Dim text = PrintAndRead(WhatToPrint.TailwaterRatingCurveTable)
 
@@ -160,12 +166,7 @@ Public Class PrintTests
 
     <Fact>
     Public Sub TailwaterRatingCurvePlot_PrintsTheAxes()
-        TypeCrossSection()
-        Dim f = frmTailWaterRatingCurve1
-        f.Show()
-        Type(f.txtTWRatingCurveStepSize, "0.75")
-        f.btnComputePlotRatingCurve.PerformClick()
-        Assert.True(f.HasPlotDone)
+        Dim f = ComputeRatingCurve()
         ' As the window's plot Print button sets them before it opens the printer window.
         modPrintTailwaterRatingCurvePlot.TWRatingCurve = TailWaterRatingCurve1
         modPrintTailwaterRatingCurvePlot.MarginScale = 12
