@@ -91,7 +91,8 @@ Public Class frmZallerelRunOffChart
         If Me.GridHeightSizedToRows = False Then
             ' Height is the sum of all row heights plus the header height plus 2; for example, 5
             ' rows of 22 plus a 25 header gives 137. The flag makes this resize happen only once.
-            Me.dgvZallerelRunoffChart.Height = Me.dgvZallerelRunoffChart.Rows.GetRowsHeight(DataGridViewElementStates.None) + dgvZallerelRunoffChart.ColumnHeadersHeight + 2
+            ' Mono's GetRowsHeight returns 0 for None, so the rows, all visible, are summed as Visible.
+            Me.dgvZallerelRunoffChart.Height = Me.dgvZallerelRunoffChart.Rows.GetRowsHeight(DataGridViewElementStates.Visible) + dgvZallerelRunoffChart.ColumnHeadersHeight + 2
             Me.GridHeightSizedToRows = True
         End If
     End Sub

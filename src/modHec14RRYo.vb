@@ -89,7 +89,7 @@ Module modHec14RRYo
         Eqs(7).coeff(0) = 0.61510101
         Eqs(7).coeff(1) = 0.0436207311
         Eqs(7).coeff(2) = -0.0468975469
-        Eqs(7).coeff(3) = 3.49326599
+        Eqs(7).coeff(3) = 0.349326599
         Eqs(7).ub = 0.8
         Eqs(7).UBType = 0
         Eqs(8).QD25 = 4.0#
@@ -102,7 +102,7 @@ Module modHec14RRYo
         ' ratio.
         Eqs(8).UBType = 1
         Eqs(9).QD25 = 4.5
-        Eqs(9).coeff(0) = 7.3953831
+        Eqs(9).coeff(0) = 0.73953831
         Eqs(9).coeff(1) = 0.077119755
         Eqs(9).coeff(2) = -0.31421196
         Eqs(9).coeff(3) = 0.68552818

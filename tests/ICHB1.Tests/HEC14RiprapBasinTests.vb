@@ -60,6 +60,22 @@ Public Class HEC14RiprapBasinTests
     End Sub
 
     <Fact>
+    Public Sub BrinkDepthOfAPipeRisesWithQAndStaysBelowTheFullPipe()
+        ' A 48 inch pipe on a 0.001 slope under 2 ft of tailwater: Q/D^2.5 runs from 3.0 to 5.0,
+        ' through the curve keys 3.5 (Q 112) and 4.5 (Q 144).
+        Dim lastYo As Double = 0
+        For Each q As String In {"96", "112", "128", "144", "160"}
+            EnterPipeCulvert(q, "2")
+            Type(frm.txtSize1, If(GetCulvertDisplayUnitsNum(2) = 1, "48", "4"))
+            Type(frm.txtInletInvertElevation, "100.1")
+            frm.btnCompute.PerformClick()
+            Dim yo As Double = CDbl(Result(7))
+            Assert.InRange(yo, lastYo + 0.01, 3.99)
+            lastYo = yo
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TailwaterButtonFillsTheDepthFromTheChannel()
         ' A trapezoidal channel: bottom 10 ft wide, side slopes 2:1, n 0.035, slope 0.01.
         Type(frmTailwaterXSection1.txtChannelSlope, "0.01")
