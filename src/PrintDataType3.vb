@@ -303,6 +303,9 @@ Public Class PrintDataType3
             If (DoPrint) Then ev.Graphics.DrawLine(currpen, p1, p2)
         Next j
 
+        printFont.Dispose()
+        drawingtool.Dispose()
+        currpen.Dispose()
     End Sub
 
 End Class
