@@ -108,6 +108,7 @@ Public Class cPrtComments
             y2c = y2c + lineshift
             ev.Graphics.DrawString(printlines(i), PrintFont, Brushes.Black, x1, y2c, sf)
             lastlineprinted = i
+            ypos = y2c
             If lastlineprinted >= numprintlines Then
                 PrintDone = True
                 Return
