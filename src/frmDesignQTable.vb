@@ -4,10 +4,12 @@ Public Class frmDesignQTable
     Private InsertRowsStartRow As Integer
 
     Private Sub frmDesignQTable_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so the same instance and its grid are kept for the next
+        ' A user close only hides the form, so the same instance and its grid are kept for the next
         ' showing.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
 
     End Sub
 
@@ -107,6 +109,7 @@ Public Class frmDesignQTable
         tempDialog = New frmInsertRows
         tempDialog.CalledFrom = eInsertRowsCalledFrom.DesignQTable
         tempDialog.ShowDialog()
+        tempDialog.Dispose()
     End Sub
 
     Public Sub InsertBlankRows(ByVal NumRows As Integer)
