@@ -17,10 +17,12 @@ Public Class frmGeneralDesign
    End Sub
    Private Sub frmGeneralDesign_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-      ' Every close request is cancelled and the form is only hidden, so entered data and results
-      ' survive and ShowTheForm can show the same instance again.
-      e.Cancel = True
-      Me.Hide()
+      ' A close requested by the user is cancelled and the form is only hidden, so entered data and
+      ' results survive and ShowTheForm can show the same instance again.
+      If e.CloseReason = CloseReason.UserClosing Then
+         e.Cancel = True
+         Me.Hide()
+      End If
    End Sub
    Private Sub GridPopUpContextMenuStrip_ItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs)
 
