@@ -59,7 +59,12 @@ Public Class frmInsertRows
 
         ' IsNumeric accepts decimals, so CInt rounds them: "2.6" becomes 3 and "0.4" becomes 0,
         ' which the next check rejects.
-        n = CInt(ns)
+        Try
+            n = CInt(ns)
+        Catch ex As OverflowException
+            MsgBox("The value entered for the rows is out of range.")
+            Return False
+        End Try
         If n <= 0 Then
             MsgBox("The number of rows must be > 0.")
             Return False
