@@ -70,9 +70,9 @@ Opn1:   [OF].Filter = "ICH Files (*.ich)|*.ich|All Files (*.*)|*.*"
         [OF].Multiselect = False
         If [OF].ShowDialog = System.Windows.Forms.DialogResult.OK Then
             FileOpen(1, [OF].FileName, OpenMode.Input)
-            Input(1, TestString)
+            If Not EOF(1) Then Input(1, TestString) Else TestString = ""
             If InStr(1, TestString, "IOWACULVERTHYDRAULICSSOFTWAREIDOTCHS", CompareMethod.Text) > 0 Then
-                Input(1, TestString)
+                If Not EOF(1) Then Input(1, TestString) Else TestString = ""
                 If InStr(1, TestString, "ENGLISHUNITS", CompareMethod.Text) > 0 Then
                     Me.Cursor = Cursors.WaitCursor
                     OpenAICHDAtaFile2([OF].FileName)
