@@ -7,8 +7,10 @@ Public Class frmSiteIdentification
     Private Sub frmSiteIdentification_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Cancelling the close and hiding keeps this instance, so the typed entries survive
         ' reopening.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub frmSiteIdentification_Load(sender As Object, e As EventArgs) Handles MyBase.Load
