@@ -343,7 +343,7 @@ Module modConcretePipeArch
                             ' NumberOfBarrels in the order they were added to the table. Field 0
                             ' is skipped because IDNum numbers itself. Reordering those columns
                             ' changes how every data line is read.
-                            r(Colcounter) = Convert.ToDouble(SplitLine(Colcounter))
+                            r(Colcounter) = Convert.ToDouble(SplitLine(Colcounter), System.Globalization.CultureInfo.InvariantCulture)
                         Next
                         ' The feet columns come from the inch values, for example a 60 inch span
                         ' gives 5.0 ft. Any extra fields that landed in these columns through the
