@@ -1242,7 +1242,7 @@ L9:
 
                 WriteLine(1, "GENERALDESIGNINFO271829", 7, CulvertTypeIndex, InletTypeIndex, WidthFt, HeightFt, Barrels)
             Else
-                WriteLine(1, "GENERALDESIGNINFO271829", 7, CulvertTypeIndex, InletTypeIndex, StandardSizesIndex)
+                WriteLine(1, "GENERALDESIGNINFO271829", 7, CulvertTypeIndex, InletTypeIndex, BoxCulvertRow.WidthFt, BoxCulvertRow.HeightFt, BoxCulvertRow.Barrels)
             End If
         End If
         ' Every other culvert type stores its three combo indexes, each plus one.
