@@ -360,7 +360,7 @@ Module modHEC14RiprapBasinDesign
             ' Each band is bracketed by neighbouring MidRange values 0.15, 0.25, ... 0.65. eqnum
             ' is the lower line and eqnum + 1 the upper one. i only runs to 5 because line i + 1
             ' must exist.
-            If FR1RA >= mFigX1_2Eqs(i).MidRange And FR1RA < mFigX1_2Eqs(i + 1).MidRange Then
+            If FR1RA >= mFigX1_2Eqs(i).MidRange And FR1RA <= mFigX1_2Eqs(i + 1).MidRange Then
                 eqnum = i
                 Exit For
             End If
