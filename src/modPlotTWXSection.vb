@@ -127,6 +127,7 @@ Module modPlotTWXSection
             g = PicBox.CreateGraphics
             g.DrawEllipse(MyPen, 70, 10, 100, 150)
             g.Dispose()
+            MyPen.Dispose()
         End Sub
 
         Sub Initialize()
@@ -453,6 +454,10 @@ Module modPlotTWXSection
             g1.DrawString(ysString, PicBox.Font, Brushes.Blue, nPoint)
 
             g1.Dispose()
+            MyPen1.Dispose()
+            MyPen2.Dispose()
+            MyPen3.Dispose()
+            MyPen4.Dispose()
         End Sub
 
 
