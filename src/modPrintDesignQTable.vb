@@ -28,6 +28,7 @@ Module modPrintDesignQTable
         Try
             Dim pd As New PrintDocument()
             pd.PrinterSettings.PrinterName = modPrinters.SelectedPrinter
+            AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
             If DoPreview Then
                 Dim pdd As New PrintPreviewDialog()
@@ -39,6 +40,12 @@ Module modPrintDesignQTable
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub pd_BeginPrint(ByVal sender As Object, ByVal ev As PrintEventArgs)
+        FirstPage = True
+        lastlineprinted = 1
+        PrintDesignQTableDone = False
     End Sub
 
     Private Sub pd_PrintPage(ByVal sender As Object, ByVal ev As PrintPageEventArgs)
@@ -181,6 +188,8 @@ Module modPrintDesignQTable
         Next
 
 
+        myPen.Dispose()
+        MyFont.Dispose()
     End Sub
     Public Sub PrintMainTitle(ByRef ypos As Single, ByVal ev As PrintPageEventArgs)
 
