@@ -53,17 +53,24 @@ Module modPrintDropInletDesign
         Try
             Dim pd As New PrintDocument()
             pd.PrinterSettings.PrinterName = modPrinters.SelectedPrinter
+            AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
             If DoPreview Then
                 Dim pdd As New PrintPreviewDialog()
                 pdd.Document = pd
                 pdd.ShowDialog()
+                pdd.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub pd_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs)
+        FirstPage = True
     End Sub
 
     ''' <summary>
@@ -88,6 +95,7 @@ Module modPrintDropInletDesign
                 CD.DeterimineTheColumns()
                 CD.GetHeightOfHeaderPrint()
                 CD.PrintDone = False
+                CD.lastDataLinePrinted = -1
             Next
             ' The design inputs appear only on the first page. The loop below starts at index 1.
             CPD.Item(0).PrintTheHeader(ypos, True)
