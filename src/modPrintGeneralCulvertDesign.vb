@@ -41,17 +41,25 @@ Module modPrintGeneralCulvertDesign
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
+            AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
             pd.DefaultPageSettings.Landscape = True
             If DoPreview Then
                 Dim prevC As New System.Windows.Forms.PrintPreviewDialog
                 prevC.Document = pd
                 prevC.ShowDialog()
+                prevC.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+    Private Sub pd_BeginPrint(sender As Object, e As Drawing.Printing.PrintEventArgs)
+        FirstPage = True
+        TrailLabels = New CulvertTrailingLinesPrintData
+        GetTheTrailingLabels(TrailLabels)
     End Sub
     Private Sub pd_PrintPage(sender As Object, ev As Drawing.Printing.PrintPageEventArgs)
         ' Changed 16May2011 to print general design which is culvert 3 so start at index 3 to culvert count -1 (3 to 4-1 = 3 - 3)
@@ -73,6 +81,7 @@ Module modPrintGeneralCulvertDesign
                 cpdd.DeterimineTheColumns()
                 cpdd.GetHeightOfHeaderPrint()
                 cpdd.PrintDone = False
+                cpdd.lastDataLinePrinted = -1
             Next
             ' Yasd advances through each call, so the order of these calls is the vertical order
             ' on the page.
