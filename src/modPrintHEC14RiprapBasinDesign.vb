@@ -65,13 +65,16 @@ Module modPrintHEC14RiprapBasinDesign
             Dim pd As PrintDocument = New PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
+            AddHandler pd.BeginPrint, Sub(s As Object, e As PrintEventArgs) FirstPage = True
             If DoPreview Then
                 Dim ppvw As New PrintPreviewDialog
                 ppvw.Document = pd
                 ppvw.ShowDialog()
+                ppvw.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
