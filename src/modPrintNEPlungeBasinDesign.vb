@@ -61,16 +61,19 @@ Module modPrintNEPlungeBasinDesign
         ' Only printer setup, preview and printing are inside the Try. An exception while
         ' gathering the section data above is not caught here and goes back to the caller.
         Try
-            Dim pd As New PrintDocument
-            pd.PrinterSettings.PrinterName = SelectedPrinter
-            AddHandler pd.PrintPage, AddressOf pd_PrintPage
-            If DoPreview = True Then
-                Dim ppvw As New PrintPreviewDialog
-                ppvw.Document = pd
-                ppvw.ShowDialog()
-            Else
-                pd.Print()
-            End If
+            Using pd As New PrintDocument
+                pd.PrinterSettings.PrinterName = SelectedPrinter
+                AddHandler pd.BeginPrint, Sub(s As Object, e As PrintEventArgs) FirstPage = True
+                AddHandler pd.PrintPage, AddressOf pd_PrintPage
+                If DoPreview = True Then
+                    Using ppvw As New PrintPreviewDialog
+                        ppvw.Document = pd
+                        ppvw.ShowDialog()
+                    End Using
+                Else
+                    pd.Print()
+                End If
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -96,8 +99,8 @@ Module modPrintNEPlungeBasinDesign
         If YPos < TopMargin Then YPos = TopMargin
 
         ' Tables are drawn only while FirstPage is True, and it is cleared after the first call.
-        ' Any later PrintPage call for the same PrintDocument draws only the site header.
-        ' SendToPrinter resets the flag, so each new print or preview starts with the full page.
+        ' Any later PrintPage call in the same print job draws only the site header.
+        ' BeginPrint resets the flag, so each new print or preview starts with the full page.
         If FirstPage = True Then
             For Each ThisCPD As PrintDataType3 In CPD
                 ' ev is stored on every section before DeterimineTheColumns and
