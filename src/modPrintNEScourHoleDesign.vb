@@ -42,15 +42,18 @@ Module modPrintNEScourHoleDesign
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
 
+            AddHandler pd.BeginPrint, Sub(s As Object, e As System.Drawing.Printing.PrintEventArgs) FirstPage = True
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
 
             If DoPreview = True Then
                 Dim objppdlg As New PrintPreviewDialog()
                 objppdlg.Document = pd
                 objppdlg.ShowDialog()
+                objppdlg.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
         End Try
