@@ -67,6 +67,7 @@ Module modPrintNORNETIAStandardDesign
             ' shown to the user in a message box.
             Pd.PrinterSettings.PrinterName = SelectedPrinter
             AddHandler Pd.PrintPage, AddressOf pd_PrintPage
+            AddHandler Pd.BeginPrint, AddressOf pd_BeginPrint
             If DoPreview = True Then
                 Dim ppvw As New PrintPreviewDialog
                 ppvw.Document = Pd
@@ -77,6 +78,16 @@ Module modPrintNORNETIAStandardDesign
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub pd_BeginPrint(sender As Object, e As PrintEventArgs)
+        FirstPage = True
+        lastlineprinted = 1
+        For Each TypeD In CPD
+            TypeD.lastLinePrinted = 1
+            TypeD.PrintDone = False
+            TypeD.PrintHeaderCount = 0
+        Next
     End Sub
 
     ''' <summary>
@@ -889,6 +900,8 @@ Module modPrintNORNETIAStandardDesign
             ev.Graphics.DrawLine(P1, P2, P3)
         Next
 
+        F1.Dispose()
+        P1.Dispose()
     End Sub
 
     ''' <summary>
