@@ -23,6 +23,7 @@ Module modPrintQDepthCalcTable
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
 
+            AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
 
             If DoPreview = True Then
@@ -35,6 +36,14 @@ Module modPrintQDepthCalcTable
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
         End Try
+
+    End Sub
+
+    Private Sub pd_BeginPrint(ByVal sender As System.Object, ByVal ev As System.Drawing.Printing.PrintEventArgs)
+
+        FirstPage = True
+        lastlineprinted = 1
+        PrintQDepthTableDone = False
 
     End Sub
 
@@ -319,6 +328,10 @@ Module modPrintQDepthCalcTable
             P2.Y = ypos
             ev.Graphics.DrawLine(Pen1, P1, P2)
         Next
+
+        drawFont.Dispose()
+        Pen1.Dispose()
+        sf.Dispose()
 
     End Sub
 
