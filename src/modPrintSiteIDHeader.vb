@@ -124,6 +124,9 @@ Module modPrintSiteIDHeader
             ev.Graphics.DrawLine(MyPen, Point1, Point2)
         Next
 
+        MyPen.Dispose()
+        ThisFont.Dispose()
+
         ' Hands the bottom edge of the header back to the caller as the next drawing position.
         ypos = Ybot
 
