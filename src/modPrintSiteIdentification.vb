@@ -12,6 +12,7 @@ Module modPrintSiteIdentification
                 Dim objppdlg As New PrintPreviewDialog()
                 objppdlg.Document = pd
                 objppdlg.ShowDialog()
+                objppdlg.Dispose()
             Else
                 pd.Print()
             End If
@@ -48,6 +49,7 @@ Module modPrintSiteIdentification
         Dim P1 As String
         P1 = "NORTHFIELD HIGHWAY AGENCY"
         ev.Graphics.DrawString(P1, drawFont, Brushes.Black, xpos, ypos, sf)
+        drawFont.Dispose()
         ypos += (1.2 * lineheight)
 
     End Sub
@@ -183,6 +185,9 @@ Module modPrintSiteIdentification
 
         ' Leaves ypos at the table's bottom edge for the caller.
         ypos = Endy
+
+        drawFont.Dispose()
+        Pen1.Dispose()
 
     End Sub
 
