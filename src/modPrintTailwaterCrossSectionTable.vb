@@ -5,7 +5,7 @@ Imports System.Drawing.Printing
 Public Module modPrintTailwaterCrossSectionTable
     ''' <summary>
     ''' These fields keep their values between PrintPage calls, which is how later pages know where
-    ''' the table left off. Only SendToPrinter resets them.
+    ''' the table left off. They are reset when each print job begins.
     ''' </summary>
     Private FirstPage As Boolean
 
@@ -30,11 +30,13 @@ Public Module modPrintTailwaterCrossSectionTable
             pd.PrinterSettings.PrinterName = SelectedPrinter
 
             AddHandler pd.PrintPage, New PrintPageEventHandler(AddressOf pd_PrintPage)
+            AddHandler pd.BeginPrint, New PrintEventHandler(AddressOf pd_BeginPrint)
 
             If DoPreview Then
-                Dim PrintPreviewDialog1 As PrintPreviewDialog = New PrintPreviewDialog()
-                PrintPreviewDialog1.Document = pd
-                PrintPreviewDialog1.ShowDialog()
+                Using PrintPreviewDialog1 As PrintPreviewDialog = New PrintPreviewDialog()
+                    PrintPreviewDialog1.Document = pd
+                    PrintPreviewDialog1.ShowDialog()
+                End Using
 
 
             Else
@@ -45,6 +47,11 @@ Public Module modPrintTailwaterCrossSectionTable
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    Private Sub pd_BeginPrint(ByVal sender As Object, ByVal ev As PrintEventArgs)
+        FirstPage = True
+        lastlineprinted = 0
     End Sub
 
     Private Sub pd_PrintPage(ByVal sender As Object, ByVal ev As PrintPageEventArgs)
@@ -336,7 +343,8 @@ Public Module modPrintTailwaterCrossSectionTable
             ev.Graphics.DrawLine(MyPen, Point1, Point2)
         Next
 
-
+        ThisFont.Dispose()
+        MyPen.Dispose()
     End Sub
 
     Public Sub PrintDataPoint(ByRef ypos As Single, ByRef XCol() As Single, ByVal TopLine As XSectionValues, ByVal ev As PrintPageEventArgs)
@@ -394,7 +402,8 @@ Public Module modPrintTailwaterCrossSectionTable
             ev.Graphics.DrawLine(MyPen, Point1, Point2)
         Next
 
-
+        ThisFont.Dispose()
+        MyPen.Dispose()
     End Sub
 
 End Module
