@@ -52,13 +52,15 @@ Friend Module modPrintTailwaterRatingCurvePlot
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
             pd.DefaultPageSettings.Landscape = True
             If DoPreview = True Then
-                Dim pdPV As New PrintPreviewDialog With {
+                Using pdPV As New PrintPreviewDialog With {
                     .Document = pd
                 }
-                pdPV.ShowDialog()
+                    pdPV.ShowDialog()
+                End Using
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -156,13 +158,15 @@ Friend Module modPrintTailwaterRatingCurvePlot
         mXTwipsPerUnit = (mXP(X1DB) - mXP(0)) / (mXDatMax - mXDatMin)
         mYTwipsPerUnit = (mYP(Y1DB) - mYP(0)) / (mYDatMax - mYDatMin)
         ' Each segment joins point i-1 to point i, so a single point draws no curve.
+        Dim CurvePen As New Pen(Color.Red, 2)
         For i = 1 To mNumPoints
             xp1 = (TWRatingCurve.RatingCurveDataPoints(i - 1).Qcfs - mXDatMin) * mXTwipsPerUnit + mXP(0)
             ly1 = (TWRatingCurve.RatingCurveDataPoints(i - 1).Elevation - mYDatMin) * mYTwipsPerUnit + mYP(0)
             xp2 = (TWRatingCurve.RatingCurveDataPoints(i).Qcfs - mXDatMin) * mXTwipsPerUnit + mXP(0)
             ly2 = (TWRatingCurve.RatingCurveDataPoints(i).Elevation - mYDatMin) * mYTwipsPerUnit + mYP(0)
-            evPrinter.Graphics.DrawLine(New Pen(Color.Red, 2), xp1, mHeight - ly1, xp2, mHeight - ly2)
+            evPrinter.Graphics.DrawLine(CurvePen, xp1, mHeight - ly1, xp2, mHeight - ly2)
         Next i
+        CurvePen.Dispose()
         Dim pt As New Point
         'X axis values
         xDiff = (mXP(X1DB) - mXP(0)) / X1DB
@@ -224,10 +228,10 @@ Friend Module modPrintTailwaterRatingCurvePlot
                 xp2 = xp1 + j * Ycdiff
                 ly2 = mYP(0) - 0.2 * etx1
                 ly3 = mYP(0) + 0.2 * etx1
-                evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), xp2, mHeight - ly2, xp2, mHeight - ly3)
+                evPrinter.Graphics.DrawLine(XPen, xp2, mHeight - ly2, xp2, mHeight - ly3)
                 ly2 = mYP(Y1DB) - 0.2 * etx1
                 ly3 = mYP(Y1DB) + 0.2 * etx1
-                evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), xp2, mHeight - ly2, xp2, mHeight - ly3)
+                evPrinter.Graphics.DrawLine(XPen, xp2, mHeight - ly2, xp2, mHeight - ly3)
             Next j
         Next i
 
@@ -331,6 +335,7 @@ Friend Module modPrintTailwaterRatingCurvePlot
         pt.X = xp1
         pt.Y = mHeight - ly1
         evPrinter.Graphics.DrawString(YRange, printFont, Brushes.Blue, pt)
+        XPen.Dispose()
 
     End Sub
 
@@ -340,6 +345,9 @@ Friend Module modPrintTailwaterRatingCurvePlot
     ''' </summary>
     Public Sub Initialize()
 
+        If printFont IsNot Nothing Then
+            printFont.Dispose()
+        End If
         printFont = New Font("Times New Roman", 9)
         Dim lineheight As Single = evPrinter.Graphics.MeasureString("F", printFont, 10000, StringFormat.GenericTypographic).Height
         Dim initblstring As Single = evPrinter.Graphics.MeasureString("100.00", printFont).Width
