@@ -29,6 +29,7 @@ Friend Module modPrintTailwaterRatingCurveTable
             Dim pd As PrintDocument = New PrintDocument()
             pd.PrinterSettings.PrinterName = SelectedPrinter
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
+            AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
 
             'See if I want to preview the print and then show it if yes
             If DoPreview = True Then
@@ -43,6 +44,11 @@ Friend Module modPrintTailwaterRatingCurveTable
             MessageBox.Show(ex.Message)
         End Try
 
+    End Sub
+
+    Private Sub pd_BeginPrint(ByVal sender As System.Object, ByVal ev As PrintEventArgs)
+        FirstPage = True
+        lastlineprinted = 1
     End Sub
 
     Private Sub pd_PrintPage(ByVal sender As System.Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
