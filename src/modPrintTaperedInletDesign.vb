@@ -39,6 +39,7 @@ Module modPrintTaperedInletDesign
         Try
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
+            AddHandler pd.BeginPrint, AddressOf pd_BeginPrint
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
             pd.DefaultPageSettings.Landscape = True
 
@@ -56,6 +57,16 @@ Module modPrintTaperedInletDesign
 
     End Sub
 
+
+    ' Each job on the document, including a print started from the preview, starts its tables
+    ' from the first row.
+    Private Sub pd_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs)
+        FirstPage = True
+        For Each C As CulvertTypePrintData2 In CPD
+            C.lastDataLinePrinted = -1
+            C.PrintDone = False
+        Next
+    End Sub
 
     Private Sub pd_PrintPage(sender As Object, ev As System.Drawing.Printing.PrintPageEventArgs)
         Dim TopOfPage As Single = ev.MarginBounds.Top
