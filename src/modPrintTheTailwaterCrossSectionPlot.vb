@@ -73,9 +73,11 @@ Module modPrintTheTailwaterCrossSectionPlot
                 Dim pre As New PrintPreviewDialog
                 pre.Document = pd
                 pre.ShowDialog()
+                pre.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
 
 
         Catch ex As Exception
@@ -142,6 +144,7 @@ Module modPrintTheTailwaterCrossSectionPlot
 
         Initialize()
         Dim BlackPen As New Pen(Color.Black, 0.5)
+        Dim GridPen As New Pen(Color.Black, 0.4)
 
         'PrintFont.Height doesn't work correctly
         StringH = evPrinter.Graphics.MeasureString("F", printFont, 10000, StringFormat.GenericTypographic).Height
@@ -210,14 +213,14 @@ Module modPrintTheTailwaterCrossSectionPlot
         P1.Y = mHeight - mYP(0)
         P2.X = mXP(XXInt)
         P2.Y = mHeight - mYP(0)
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), P1, P2)
+        evPrinter.Graphics.DrawLine(BlackPen, P1, P2)
 
         'Draw the left border
         P1.X = mXP(0)
         P1.Y = mHeight - mYP(0)
         P2.X = mXP(0)
         P2.Y = mHeight - mYP(YYInt)
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), P1, P2)
+        evPrinter.Graphics.DrawLine(BlackPen, P1, P2)
 
         'Ratio of Twips to units
         '------------------------------------------------------------------
@@ -232,6 +235,7 @@ Module modPrintTheTailwaterCrossSectionPlot
         Dim LW As Integer
         LW = 2
         Dim P As New Pen(Color.Black, LW * 2)
+        Dim RedPen As New Pen(Color.Red, LW)
 
 
         For i = 0 To mNumSegments
@@ -240,7 +244,7 @@ Module modPrintTheTailwaterCrossSectionPlot
             x2 = (TWData.CrossSectionSegments.Item(i).X2 - mXDatMin) * mXTwipsPerUnit + mXP(0)
             y2 = (TWData.CrossSectionSegments.Item(i).Y2 - mYDatMin) * mYTwipsPerUnit + mYP(0)
 
-            evPrinter.Graphics.DrawLine(New Pen(Color.Red, LW), x1, mHeight - y1, x2, mHeight - y2)
+            evPrinter.Graphics.DrawLine(RedPen, x1, mHeight - y1, x2, mHeight - y2)
         Next
 
         'Draw the Mann n line
@@ -249,7 +253,7 @@ Module modPrintTheTailwaterCrossSectionPlot
 
         ' The horizontal roughness bar sits three text heights above the plot top and spans the
         ' full station range.
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), x1, mHeight - (mYP(YYInt) + mMannNHBarShift), x2, mHeight - (mYP(YYInt) + mMannNHBarShift))
+        evPrinter.Graphics.DrawLine(BlackPen, x1, mHeight - (mYP(YYInt) + mMannNHBarShift), x2, mHeight - (mYP(YYInt) + mMannNHBarShift))
 
         'Add the additional Mann n lines
         nMannN = 0
@@ -292,7 +296,7 @@ Module modPrintTheTailwaterCrossSectionPlot
             x2 = (mMannNX(i) - mXDatMin) * mXTwipsPerUnit + mXP(0)
             y2 = mYP(YYInt) + mMannNHBarShift + mMannNVTopShift
 
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), x1, mHeight - y1, x2, mHeight - y2)
+            evPrinter.Graphics.DrawLine(BlackPen, x1, mHeight - y1, x2, mHeight - y2)
         Next
         'Labal the Mann's
         'First height of text
@@ -347,7 +351,7 @@ Module modPrintTheTailwaterCrossSectionPlot
             y2 = mYP(YYInt) + mOBShift
 
 
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), x1, mHeight - y1, x2, mHeight - y2)
+            evPrinter.Graphics.DrawLine(BlackPen, x1, mHeight - y1, x2, mHeight - y2)
         End If
         If TWData.HasROB Then
             TextStringWd = evPrinter.Graphics.MeasureString("ROB", printFont).Width
@@ -371,7 +375,7 @@ Module modPrintTheTailwaterCrossSectionPlot
 
             y2 = mYP(YYInt) + mOBShift
 
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), x1, mHeight - y1, x2, mHeight - y2)
+            evPrinter.Graphics.DrawLine(BlackPen, x1, mHeight - y1, x2, mHeight - y2)
         End If
 
 
@@ -419,17 +423,17 @@ Module modPrintTheTailwaterCrossSectionPlot
         TickLen = DDX / 10
         For GridLineNum = 0 To XXInt
             DX = DX + DDX
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.4), DX, mHeight - Y, DX, mHeight - mYP(YYInt))
+            evPrinter.Graphics.DrawLine(GridPen, DX, mHeight - Y, DX, mHeight - mYP(YYInt))
             'Draw small ticks in the middle
             If GridLineNum < XXInt Then
                 For TickJ = 1 To 9
                     TickX = DX + TickJ * TickLen
                     TickY = mYP(0) - 0.2 * TextStringHt
                     TickY2 = mYP(0) + 0.2 * TextStringHt
-                    evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), TickX, mHeight - TickY, TickX, mHeight - TickY2)
+                    evPrinter.Graphics.DrawLine(BlackPen, TickX, mHeight - TickY, TickX, mHeight - TickY2)
                     TickY = mYP(YYInt) - 0.2 * TextStringHt
                     TickY2 = mYP(YYInt) + 0.2 * TextStringHt
-                    evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), TickX, mHeight - TickY, TickX, mHeight - TickY2)
+                    evPrinter.Graphics.DrawLine(BlackPen, TickX, mHeight - TickY, TickX, mHeight - TickY2)
 
                 Next
             End If
@@ -491,7 +495,7 @@ Module modPrintTheTailwaterCrossSectionPlot
         TickLen = DDY / 10
         For GridLineNum = 0 To YYInt
             Y = Y + DDY
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.4), X, mHeight - Y, TickX, mHeight - Y)
+            evPrinter.Graphics.DrawLine(GridPen, X, mHeight - Y, TickX, mHeight - Y)
             'Draw small ticks in the middle
             If GridLineNum < YYInt Then
                 For TickJ = 1 To 9
@@ -499,10 +503,10 @@ Module modPrintTheTailwaterCrossSectionPlot
                     ' TextStringHt here is the height of the last depth label measured above.
                     TickX1 = mXP(0) - 0.2 * TextStringHt
                     TickX2 = mXP(0) + 0.2 * TextStringHt
-                    evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), TickX1, mHeight - TickY, TickX2, mHeight - TickY)
+                    evPrinter.Graphics.DrawLine(BlackPen, TickX1, mHeight - TickY, TickX2, mHeight - TickY)
                     TickX1 = mXP(XXInt) - 0.2 * TextStringHt
                     TickX2 = mXP(XXInt) + 0.2 * TextStringHt
-                    evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), TickX1, mHeight - TickY, TickX2, mHeight - TickY)
+                    evPrinter.Graphics.DrawLine(BlackPen, TickX1, mHeight - TickY, TickX2, mHeight - TickY)
 
                 Next
             End If
@@ -511,7 +515,7 @@ Module modPrintTheTailwaterCrossSectionPlot
         'Add the reference line for Elevation = 0
         Y = (TWData.MinimumElevation - mYDatMin) * mYTwipsPerUnit + mYP(0)
         ' Drawn at MinimumElevation, where the depth scale reads zero.
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), X, mHeight - Y, TickX, mHeight - Y)
+        evPrinter.Graphics.DrawLine(BlackPen, X, mHeight - Y, TickX, mHeight - Y)
 
 
         'Label the Axes
@@ -545,6 +549,11 @@ Module modPrintTheTailwaterCrossSectionPlot
         StartPt.Y = mHeight - Y
         evPrinter.Graphics.DrawString(XX, printFont, Brushes.Blue, CType(StartPt, Point))
 
+        BlackPen.Dispose()
+        GridPen.Dispose()
+        RedPen.Dispose()
+        P.Dispose()
+        ThinBlackPen.Dispose()
 
     End Sub
     ' --------------------------------------------------------------------------
@@ -556,6 +565,7 @@ Module modPrintTheTailwaterCrossSectionPlot
 
 
         ' A new font is created on each call, and every measurement and label in the plot uses it.
+        If printFont IsNot Nothing Then printFont.Dispose()
         printFont = New Font("Times New Roman", 9)
 
         'These are the limits fo plotting area on the plot
