@@ -27,9 +27,11 @@ Module modPrtZallerelRunoffChart
                 ppvw = New PrintPreviewDialog
                 ppvw.Document = pd
                 ppvw.ShowDialog()
+                ppvw.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -120,6 +122,7 @@ Module modPrtZallerelRunoffChart
 
         printText = "Chart Q:  " & frmZallerelRunoffChart1.lblChartQ.Text.Trim() & "  cfs"
         ev.Graphics.DrawString(printText, printFont, Brushes.Black, pacelyright, ypos, sform)
+        printFont.Dispose()
 
     End Sub
 
@@ -291,6 +294,8 @@ Module modPrtZallerelRunoffChart
             ev.Graphics.DrawLine(pen1, TopLf, TopRt)
 
         Next nrowdataptr
+        pen1.Dispose()
+        printFont.Dispose()
     End Sub
 #End Region 'Page_Printe
 
