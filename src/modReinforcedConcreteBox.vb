@@ -137,7 +137,7 @@ Module modReinforcedConcreteBox
         refnColumn = New DataColumn
         refnColumn.AllowDBNull = True
         refnColumn.ColumnName = "GeneralDesignSizes"
-        refnColumn.Caption = "Height" & vbCrLf & "(feet)"
+        refnColumn.Caption = "General Design" & vbCrLf & "Sizes"
         refnColumn.DataType = System.Type.GetType("System.String")
         refnColumn.DefaultValue = ""
         StandardConcreteBoxSizesDT.Columns.Add(refnColumn)
