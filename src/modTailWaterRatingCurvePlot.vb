@@ -234,6 +234,9 @@ Module modTailWaterRatingCurvePlot
             pt.X = x1
             pt.Y = mHeight - y1
             dc.DrawString(lbl, PicBox.Font, Brushes.Blue, pt)
+            gbdata.Dispose()
+            TWRatingcurvepen.Dispose()
+            gpenLight.Dispose()
             dc.Dispose()
 
         End Sub
