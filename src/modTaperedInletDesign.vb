@@ -661,8 +661,8 @@ Module modTaperedInletDesign
             End Select
             ' The strict "<" keeps a barrel from matching the inlet width, so every listed barrel
             ' is a real taper.
-            sFilter = "HeightFt = " & InletHeight & " AND WidthFt < " & inletWidth & " AND " & _
-                            "WidthFt >= " & barrelWidthDesiredMin & " AND NumberOfBarrels = " & ibarrels
+            sFilter = "HeightFt = " & InletHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND WidthFt < " & inletWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND " & _
+                            "WidthFt >= " & barrelWidthDesiredMin.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND NumberOfBarrels = " & ibarrels
             Dim dr As DataRow()
             dr = StandardConcreteBoxSizesDT.Select(sFilter, sSort)
             For Each row As DataRow In dr
