@@ -103,10 +103,12 @@ Module modTextHandling
                 i += 1
             Else
                 ' Backs up to the last space or comma, which stays at the end of the printed line.
-                Do While (Mid$(body2, i, 1) <> " ") And (Mid$(body2, i, 1) <> ",")
+                Dim breakAt As Integer = i
+                Do While (i > 0) AndAlso (Mid$(body2, i, 1) <> " ") AndAlso (Mid$(body2, i, 1) <> ",")
                     i -= 1
 
                 Loop
+                If i = 0 Then i = Math.Max(breakAt - 1, 1)
                 LineCount += 1
                 ReDim Preserve TextOut(LineCount)
                 TextOut(LineCount) = Left$(body2, i)
