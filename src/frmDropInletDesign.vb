@@ -8,8 +8,10 @@ Public Class frmDropInletDesign
     ''' ShowTheForm call.
     ''' </summary>
     Private Sub frmDropInletDesign_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
     Public Sub ShowTheForm()
         Me.Show()

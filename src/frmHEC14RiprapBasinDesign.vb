@@ -12,10 +12,12 @@ Public Class frmHEC14RiprapBasinDesign
 
     Private Sub frmHEC14RiprapBasinDesign_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' The instance survives closing, so ShowTheForm can show it again with its inputs and
+        ' The instance survives the user closing it, so ShowTheForm can show it again with its inputs and
         ' results still in place.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub frmHEC14RiprapBasinDesign_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -8,10 +8,12 @@ Public Class frmNEPlungeBasinDesign
 
     Private Sub frmNEPlungeBasinDesign_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' The instance survives closing, so ShowTheForm can show it again with its inputs and
+        ' The instance survives the user closing it, so ShowTheForm can show it again with its inputs and
         ' results still in place.
-        e.Cancel = True        '   this hides the form rather than closing it
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True        '   this hides the form rather than closing it
+            Me.Hide()
+        End If
 
     End Sub
 

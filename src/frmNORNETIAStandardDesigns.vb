@@ -5,10 +5,12 @@ Public Class frmNORNETIAStandardDesigns
     End Sub
 
     Private Sub frmNORNETIAStandardDesigns_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so this one instance and its grid results stay alive and
+        ' A user close only hides the form, so this one instance and its grid results stay alive and
         ' ShowTheForm can show them again.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub btnCompute_Click(sender As Object, e As EventArgs) Handles btnCompute.Click

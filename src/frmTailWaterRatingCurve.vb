@@ -19,10 +19,12 @@ Public Class frmTailWaterRatingCurve
         End If
     End Sub
     Private Sub frmTailWaterRatingCurve_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is cancelled and the form only hidden, so this one instance keeps its computed
+        ' A user close is cancelled and the form only hidden, so this one instance keeps its computed
         ' curve and HasPlotDone and can be shown again.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
     Private Sub btnComputePlotRatingCurve_Click(sender As Object, e As EventArgs) Handles btnComputePlotRatingCurve.Click
         TryComputingTailWaterRatingCurve()

@@ -6,8 +6,10 @@ Public Class frmTailwaterQDepth
     Private Sub frmTailwaterQDepth_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Hiding instead of closing keeps this instance and its computed table, so ShowTheForm can
         ' show them again.
-        e.Cancel = True 'do not close the form when the user hits the X button
-        Me.Hide() 'instead just hide it
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True 'do not close the form when the user hits the X button
+            Me.Hide() 'instead just hide it
+        End If
     End Sub
 
     Private Sub btnCompute_Click(sender As Object, e As EventArgs) Handles btnCompute.Click

@@ -21,10 +21,12 @@ Public Class frmTailwaterXSection
 
     End Sub
     Private Sub frmTailwaterXSection_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so the same instance, with its grid data and last plot, is
+        ' A user close only hides the form, so the same instance, with its grid data and last plot, is
         ' reused when it is shown again.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
 
     End Sub
 

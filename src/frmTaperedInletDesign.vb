@@ -11,8 +11,10 @@ Public Class frmTaperedInletDesign
     ''' last results, is reused by ShowTheForm.
     ''' </summary>
     Private Sub frmTaperedInletDesign_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = True 'cancel the close
-        Me.Hide() 'and just hide the form
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True 'cancel the close
+            Me.Hide() 'and just hide the form
+        End If
     End Sub
 
     Public Sub ShowTheForm()

@@ -9,10 +9,12 @@ Public Class frmZallerelRunOffChart
     Public GridHeightSizedToRows As Boolean = False
 
     Private Sub frmZallerelRunOffChart_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so the same instance keeps its inputs and grid and
+        ' A user close only hides the form, so the same instance keeps its inputs and grid and
         ' ShowTheForm can show it again.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub cmboIRCLandUse_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmboIRCLandUse.SelectedIndexChanged
