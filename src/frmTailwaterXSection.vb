@@ -263,6 +263,7 @@ Public Class frmTailwaterXSection
         Dim dlgInsertRows As New frmInsertRows
         dlgInsertRows.CalledFrom = 1
         dlgInsertRows.ShowDialog()
+        dlgInsertRows.Dispose()
     End Sub
 
 
