@@ -368,7 +368,7 @@ Module modConcretePipeArch
             With dcSizeText
                 .AllowDBNull = True
                 .ColumnName = "GeneralDesignSizes"
-                .Caption = "Height" & vbNewLine & "(feet)"
+                .Caption = "General Design" & vbNewLine & "Sizes"
                 .DataType = Type.GetType("System.String")
                 .DefaultValue = "" 'Set default value of the column to an empty string
             End With

@@ -72,7 +72,7 @@ Module modCorrugatedMetalPipe
         With newcolumn
             .AllowDBNull = True
             .ColumnName = "GeneralDesignSizes"
-            .Caption = "Height" & vbCrLf & "(feet)"
+            .Caption = "General Design" & vbCrLf & "Sizes"
             .DataType = System.Type.GetType("System.String")
             .DefaultValue = ""
         End With

@@ -466,7 +466,7 @@ Module modStandardConcretePipe
         GeneralDesignSizes = New DataColumn()
         GeneralDesignSizes.AllowDBNull = True
         GeneralDesignSizes.ColumnName = "GeneralDesignSizes"
-        GeneralDesignSizes.Caption = "Height" & vbCrLf + "(feet)"
+        GeneralDesignSizes.Caption = "General Design" & vbCrLf & "Sizes"
         GeneralDesignSizes.DataType = Type.GetType("System.String")
         GeneralDesignSizes.DefaultValue = ""
         StandardConcretePipeSizesDT.Columns.Add(GeneralDesignSizes)

@@ -220,7 +220,7 @@ Module modSteelPipeArch
         tmpcolumn1 = New DataColumn
         tmpcolumn1.AllowDBNull = True
         tmpcolumn1.ColumnName = "GeneralDesignSizes"
-        tmpcolumn1.Caption = "Height" & vbCrLf & "(feet)"
+        tmpcolumn1.Caption = "General Design" & vbCrLf & "Sizes"
         tmpcolumn1.DataType = System.Type.GetType("System.String")
         tmpcolumn1.DefaultValue = ""
         StandardSteelPipeArchSizesDT.Columns.Add(tmpcolumn1)

@@ -203,7 +203,7 @@ Module modSteelPipeArch2
         With col
             .AllowDBNull = True
             .ColumnName = "GeneralDesignSizes"
-            .Caption = "Height" & vbCrLf & "(feet)"
+            .Caption = "General Design" & vbCrLf & "Sizes"
             .DataType = System.Type.GetType("System.String")
             .DefaultValue = ""
         End With
