@@ -56,7 +56,7 @@ Module modCorrugatedMetalPipe
                     ' stops the load.
                     parts = mstring.Split(";"c)
                     newrow = StandardCorrugatedMetalPipeSizesDT.NewRow
-                    newrow.Item("PipeDiameterInches") = Convert.ToDouble(parts(0))
+                    newrow.Item("PipeDiameterInches") = Convert.ToDouble(parts(0), System.Globalization.CultureInfo.InvariantCulture)
                     newrow.Item("NumberOfBarrels") = Convert.ToInt32(parts(1))
                     ' For example, 36 inches gives 3.0 feet.
                     newrow.Item("PipeDiameterFeet") = newrow.Item("PipeDiameterInches") / 12.0

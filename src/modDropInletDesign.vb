@@ -156,6 +156,7 @@ Module modDropInletDesign
 
     Public Sub CreateDropInletParametersDT()
         DropInletParametersDT = New DataTable("DropInletParameters")
+        DropInletParametersDT.Locale = System.Globalization.CultureInfo.InvariantCulture
 
         'unique ID for a given row, always increases
         Dim DatCol As New DataColumn()

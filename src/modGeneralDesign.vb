@@ -420,6 +420,7 @@ Module modGeneralDesign
     Public Sub CreateCulvertTypesDataTable()
 
         CulvertTypesDT = New DataTable("GeneralDesignCulvertTypes")
+        CulvertTypesDT.Locale = System.Globalization.CultureInfo.InvariantCulture
 
         ' Create the typed columns in the DataTable.
         Dim DataCol(0) As DataColumn
@@ -610,6 +611,7 @@ NextTable1:
     Public Sub CreateCulvertShapesDataTable()
 
         CulvertShapesDT = New DataTable("GeneralCulvertShapes")
+        CulvertShapesDT.Locale = System.Globalization.CultureInfo.InvariantCulture
 
         Dim newcol As DataColumn
 
@@ -671,6 +673,7 @@ NextTable2:
     Public Sub CreateCulvertStandardSizeNumberDataTable()
 
         CulvertStandardSizeNumberDT = New DataTable("GeneralCulvertStandardSizeNumber")
+        CulvertStandardSizeNumberDT.Locale = System.Globalization.CultureInfo.InvariantCulture
 
 
         Dim newcol As DataColumn
@@ -744,6 +747,7 @@ NextTable3:
         Dim newcol As DataColumn
 
         CulvertInletsDT = New DataTable("GeneralDesignCulvertInlets")
+        CulvertInletsDT.Locale = System.Globalization.CultureInfo.InvariantCulture
 
         ' Create the typed columns in the DataTable.
         Dim DataCol(1) As DataColumn

@@ -45,6 +45,7 @@ Module modNORNETIAStandardDesign
     Public Sub NORNETIAStandardDesignParametersDataTable()
         NORNETIAStandardDesignParametersDT = New DataTable
         NORNETIAStandardDesignParametersDT = New DataTable("NORNETIAStandardDesignParameters")
+        NORNETIAStandardDesignParametersDT.Locale = System.Globalization.CultureInfo.InvariantCulture
         Dim dc As DataColumn = New DataColumn
         dc.AllowDBNull = False
         ' IDNum is column 0 and numbered automatically, so the file fills columns 1 onward. The

@@ -115,14 +115,14 @@ Module modReinforcedConcreteBox
             strArray = inString.Split(";"c)
 
             refnrow = StandardConcreteBoxSizesDT.NewRow
-            refnrow("WidthFt") = Convert.ToDouble(strArray(1))
-            refnrow("HeightFt") = Convert.ToDouble(strArray(2))
+            refnrow("WidthFt") = Convert.ToDouble(strArray(1), System.Globalization.CultureInfo.InvariantCulture)
+            refnrow("HeightFt") = Convert.ToDouble(strArray(2), System.Globalization.CultureInfo.InvariantCulture)
             refnrow("NumberOfBarrels") = Convert.ToInt32(strArray(3))
             StandardConcreteBoxSizesDT.Rows.Add(refnrow)
 
             IDNum = Convert.ToInt32(strArray(0))
-            WidthFt = Convert.ToDouble(strArray(1))
-            HeightFt = Convert.ToDouble(strArray(2))
+            WidthFt = Convert.ToDouble(strArray(1), System.Globalization.CultureInfo.InvariantCulture)
+            HeightFt = Convert.ToDouble(strArray(2), System.Globalization.CultureInfo.InvariantCulture)
             Barrels = Convert.ToInt32(strArray(3))
 
             BoxCulvertDataV4.AddNewRow(IDNum, WidthFt, HeightFt, Barrels)
@@ -188,8 +188,8 @@ Module modReinforcedConcreteBox
             strArray = inString.Split(";"c)
 
             IDNum = Convert.ToInt32(strArray(0))
-            WidthFt = Convert.ToDouble(strArray(1))
-            HeightFt = Convert.ToDouble(strArray(2))
+            WidthFt = Convert.ToDouble(strArray(1), System.Globalization.CultureInfo.InvariantCulture)
+            HeightFt = Convert.ToDouble(strArray(2), System.Globalization.CultureInfo.InvariantCulture)
             Barrels = Convert.ToInt32(strArray(3))
 
             BoxCulvertDataV3.AddNewRow(IDNum, WidthFt, HeightFt, Barrels)

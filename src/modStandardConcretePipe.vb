@@ -450,7 +450,7 @@ Module modStandardConcretePipe
 
             'Add a row to the Standard data table using the input format
             StandardDesignRow = StandardConcretePipeSizesDT.NewRow
-            StandardDesignRow("PipeDiameterInches") = Convert.ToDouble(items(0))
+            StandardDesignRow("PipeDiameterInches") = Convert.ToDouble(items(0), System.Globalization.CultureInfo.InvariantCulture)
             StandardDesignRow("NumberOfBarrels") = Convert.ToInt32(items(1))
             ' 48 inches gives 4.0 ft.
             StandardDesignRow("PipeDiameterFeet") = StandardDesignRow("PipeDiameterInches") / 12.0

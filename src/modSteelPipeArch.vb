@@ -194,7 +194,7 @@ Module modSteelPipeArch
                             ' CreateStandardSteelPipeArchSizesDataTable: 3 SpanInches, 4
                             ' RiseInches, 5 BRInches, 6 TRInches, 7 CRInches, 8 NumberOfBarrels.
                             ' Field 0 is never read, because column 0 is the auto-numbered IDNum.
-                            anewrow(ikey) = Convert.ToDouble(arrayofnumbers(ikey))
+                            anewrow(ikey) = Convert.ToDouble(arrayofnumbers(ikey), System.Globalization.CultureInfo.InvariantCulture)
                             ikey += 1
                         Loop
                         anewrow("SpanFt") = anewrow("SpanInches") / 12

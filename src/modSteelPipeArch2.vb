@@ -185,7 +185,7 @@ Module modSteelPipeArch2
             newrow.Item("NominalRiseInches") = Convert.ToString(tparmsar(2)).Trim
             jucnt = UBound(tparmsar)
             For jcount = 3 To jucnt
-                newrow.Item(jcount) = Convert.ToDouble(tparmsar(jcount))
+                newrow.Item(jcount) = Convert.ToDouble(tparmsar(jcount), System.Globalization.CultureInfo.InvariantCulture)
             Next
             ' Inches are converted to feet. For example, 66 inches / 12 gives 5.5 ft.
             newrow.Item("SpanFt") = newrow.Item("SpanInches") / 12

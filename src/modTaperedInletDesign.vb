@@ -122,6 +122,7 @@ Module modTaperedInletDesign
         'IDNum will be set automatically
 
         TaperedInletZLDT = New DataTable("TaperedInletZLValues")
+        TaperedInletZLDT.Locale = System.Globalization.CultureInfo.InvariantCulture
         Dim DatCol As New DataColumn()
 
         'Add the datacolumns to the datatable
@@ -166,6 +167,7 @@ Module modTaperedInletDesign
         'IDNum will be set automatically
 
         TaperedInletParametersDT = New DataTable("TaperedInletParameters")
+        TaperedInletParametersDT.Locale = System.Globalization.CultureInfo.InvariantCulture
         Dim DatCol As New DataColumn()
 
         'Add the datacolumns to the datatable
