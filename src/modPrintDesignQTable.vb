@@ -34,9 +34,11 @@ Module modPrintDesignQTable
                 Dim pdd As New PrintPreviewDialog()
                 pdd.Document = pd
                 pdd.ShowDialog()
+                pdd.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -72,9 +72,11 @@ Module modPrintNORNETIAStandardDesign
                 Dim ppvw As New PrintPreviewDialog
                 ppvw.Document = Pd
                 ppvw.ShowDialog()
+                ppvw.Dispose()
             Else
                 Pd.Print()
             End If
+            Pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -30,9 +30,11 @@ Module modPrintQDepthCalcTable
                 Dim objppdlg As New PrintPreviewDialog()
                 objppdlg.Document = pd
                 objppdlg.ShowDialog()
+                objppdlg.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
         End Try

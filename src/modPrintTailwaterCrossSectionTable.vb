@@ -43,6 +43,7 @@ Public Module modPrintTailwaterCrossSectionTable
                 pd.Print()
 
             End If
+            pd.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -36,10 +36,12 @@ Friend Module modPrintTailwaterRatingCurveTable
                 Dim ppvw As New PrintPreviewDialog
                 ppvw.Document = pd
                 ppvw.ShowDialog()
+                ppvw.Dispose()
             Else
                 'Send document to the printer.
                 pd.Print()
             End If
+            pd.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -47,9 +47,11 @@ Module modPrintTaperedInletDesign
                 Dim pre As New PrintPreviewDialog
                 pre.Document = pd
                 pre.ShowDialog()
+                pre.Dispose()
             Else
                 pd.Print()
             End If
+            pd.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
