@@ -88,6 +88,7 @@ Public Class PrintDataType3
             xcol.Add(Lnew)
         Next icol
 
+        printFont.Dispose()
     End Sub
 
     ''' <summary>
@@ -137,6 +138,7 @@ Public Class PrintDataType3
         p2.X = xcol(xcol.Count - 1)
         p2.Y = ypos
         If (DoPrint) Then ev.Graphics.DrawLine(currpen, p1, p2)
+        printFont.Dispose()
         printFont = New Font("Times New Roman", 9)
         yspace = 1.0 * ev.Graphics.MeasureString("F", printFont).Height
 
@@ -206,6 +208,9 @@ Public Class PrintDataType3
 
         End If
 
+        printFont.Dispose()
+        drawingtool.Dispose()
+        currpen.Dispose()
     End Sub
 
 

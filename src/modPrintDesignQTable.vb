@@ -192,6 +192,7 @@ Module modPrintDesignQTable
 
         myPen.Dispose()
         MyFont.Dispose()
+        sf.Dispose()
     End Sub
     Public Sub PrintMainTitle(ByRef ypos As Single, ByVal ev As PrintPageEventArgs)
 
@@ -210,6 +211,8 @@ Module modPrintDesignQTable
         Dim myPen As Pen = New Pen(Drawing.Color.Black, 1)
         ev.Graphics.DrawLine(myPen, xpos, ypos, xpos + lengthofstring, ypos)
         ypos = ypos + 1.2 * LineSpacing
+        MyFont.Dispose()
+        myPen.Dispose()
 
     End Sub
     ''' <summary>
@@ -294,6 +297,7 @@ Module modPrintDesignQTable
             Next
             XCol(Column + 1) = XCol(Column) + MaxLengthofText + xwidth
         Next
+        MyFont.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the two caption rows inside a ruled box at the top of the table.
@@ -358,6 +362,9 @@ Module modPrintDesignQTable
             P2.Y = ypos
             ev.Graphics.DrawLine(myPen, P1, P2)
         Next
+        MyFont.Dispose()
+        myPen.Dispose()
+        sf.Dispose()
 
     End Sub
 End Module

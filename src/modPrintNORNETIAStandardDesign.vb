@@ -149,6 +149,7 @@ Module modPrintNORNETIAStandardDesign
                 Dim tmp As Single = xcol(columncounter) + widest + TC
                 xcol.Add(tmp)
             Next
+            F1.Dispose()
         End Sub
 
     End Class
@@ -316,6 +317,7 @@ Module modPrintNORNETIAStandardDesign
             Dim tmp As Single = XCol(columncounter) + widest + TC
             XCol.Add(tmp)
         Next
+        F1.Dispose()
 
     End Sub
 
@@ -353,6 +355,7 @@ Module modPrintNORNETIAStandardDesign
         P3.Y = ypos
         ev.Graphics.DrawLine(P1, P2, P3)
 
+        F1.Dispose()
         F1 = New Font("Times New Roman", 9)
 
         LineHeight = ev.Graphics.MeasureString("F", F1).Height
@@ -413,6 +416,9 @@ Module modPrintNORNETIAStandardDesign
             P3.Y = ypos
             ev.Graphics.DrawLine(P1, P2, P3)
         Next
+        F1.Dispose()
+        P1.Dispose()
+        SF.Dispose()
 
     End Sub
 
@@ -811,6 +817,7 @@ Module modPrintNORNETIAStandardDesign
         P3.Y = ypos
         ev.Graphics.DrawLine(P1, P2, P3)
 
+        F1.Dispose()
         F1 = New Font("Times New Roman", 9)
 
         LineHeight = ev.Graphics.MeasureString("F", F1).Height
@@ -852,6 +859,9 @@ Module modPrintNORNETIAStandardDesign
             P3.Y = ypos
             ev.Graphics.DrawLine(P1, P2, P3)
         Next
+        F1.Dispose()
+        P1.Dispose()
+        SF.Dispose()
 
     End Sub
 
@@ -904,6 +914,7 @@ Module modPrintNORNETIAStandardDesign
 
         F1.Dispose()
         P1.Dispose()
+        SF.Dispose()
     End Sub
 
     ''' <summary>

@@ -115,6 +115,7 @@ Module modPrintQDepthCalcTable
         ev.Graphics.DrawString(P1, drawFont, Brushes.Black, xpos, ypos)
         ypos += lineheight
         ypos += 0.2 * lineheight
+        drawFont.Dispose()
 
     End Sub
 
@@ -204,6 +205,7 @@ Module modPrintQDepthCalcTable
             Next worklinecount
             XCol(columncount + 1) = XCol(columncount) + colwidth + space2char
         Next columncount
+        fontPrint.Dispose()
 
     End Sub
 
@@ -273,6 +275,9 @@ Module modPrintQDepthCalcTable
             P2.Y = ypos
             ev.Graphics.DrawLine(Pen1, P1, P2)
         Next
+        drawFont.Dispose()
+        Pen1.Dispose()
+        sf.Dispose()
 
     End Sub
 

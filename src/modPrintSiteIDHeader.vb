@@ -126,6 +126,7 @@ Module modPrintSiteIDHeader
 
         MyPen.Dispose()
         ThisFont.Dispose()
+        sf.Dispose()
 
         ' Hands the bottom edge of the header back to the caller as the next drawing position.
         ypos = Ybot

@@ -51,6 +51,7 @@ Module modPrintSiteIdentification
         ev.Graphics.DrawString(P1, drawFont, Brushes.Black, xpos, ypos, sf)
         drawFont.Dispose()
         ypos += (1.2 * lineheight)
+        sf.Dispose()
 
     End Sub
 
@@ -188,6 +189,7 @@ Module modPrintSiteIdentification
 
         drawFont.Dispose()
         Pen1.Dispose()
+        sf.Dispose()
 
     End Sub
 

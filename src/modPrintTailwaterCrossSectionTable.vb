@@ -147,6 +147,7 @@ Public Module modPrintTailwaterCrossSectionTable
 
         ev.Graphics.DrawLine(MyPen, Point1, Point2)
 
+        ThisFont.Dispose()
         ThisFont = New Font("Times New Roman", 10)
 
         Yinc = 1 * ev.Graphics.MeasureString("F", ThisFont).Height
@@ -179,6 +180,9 @@ Public Module modPrintTailwaterCrossSectionTable
 
         ypos = ypos + Yinc
 
+        ThisFont.Dispose()
+        sf.Dispose()
+        MyPen.Dispose()
     End Sub
 
     Public Sub GetTableLines(ByRef AllLines As List(Of XSectionValues))
@@ -265,6 +269,7 @@ Public Module modPrintTailwaterCrossSectionTable
             XCol(Col + 1) = XCol(Col) + Wcol + Wcolpad
         Next
 
+        ThisFont.Dispose()
     End Sub
 
     Public Sub PrintTableHeader(ByRef ypos As Single, ByRef XCol() As Single, ByVal TopLine As XSectionValues, ByVal ev As PrintPageEventArgs)
@@ -346,6 +351,7 @@ Public Module modPrintTailwaterCrossSectionTable
 
         ThisFont.Dispose()
         MyPen.Dispose()
+        sf.Dispose()
     End Sub
 
     Public Sub PrintDataPoint(ByRef ypos As Single, ByRef XCol() As Single, ByVal TopLine As XSectionValues, ByVal ev As PrintPageEventArgs)
@@ -405,6 +411,7 @@ Public Module modPrintTailwaterCrossSectionTable
 
         ThisFont.Dispose()
         MyPen.Dispose()
+        sf.Dispose()
     End Sub
 
 End Module

@@ -147,12 +147,12 @@ Friend Module modPrintTailwaterRatingCurvePlot
         pt1.Y = mHeight - mYP(0)
         pt2.X = mXP(X1DB)
         pt2.Y = mHeight - mYP(0)
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), mXP(0), mHeight - mYP(0), mXP(X1DB), mHeight - mYP(0))
+        evPrinter.Graphics.DrawLine(XPen, mXP(0), mHeight - mYP(0), mXP(X1DB), mHeight - mYP(0))
         pt1.X = mXP(0)
         pt1.Y = mHeight - mYP(0)
         pt2.X = mXP(0)
         pt2.Y = mHeight - mYP(Y1DB)
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), pt1, pt2)
+        evPrinter.Graphics.DrawLine(XPen, pt1, pt2)
         ' Page units per data unit. For example, an 800-unit wide plot over 0 to 400 cfs gives 2
         ' units per cfs. A zero range gives no usable scale.
         mXTwipsPerUnit = (mXP(X1DB) - mXP(0)) / (mXDatMax - mXDatMin)
@@ -206,6 +206,7 @@ Friend Module modPrintTailwaterRatingCurvePlot
         ly1 = mYP(0) - 0.5 * etx1
         Ycdiff = xDiff / 10
         decrement = -1
+        Dim GridPen As New Pen(Color.Black, 0.4)
         For i = 0 To X1DB
             xp1 = xp1 + xDiff
             ly2 = ly1
@@ -217,7 +218,7 @@ Friend Module modPrintTailwaterRatingCurvePlot
             ' Each major line starts just below its own label row, so lowered labels get a longer
             ' leader line.
             ly2 = ly2 + 0.25 * etx1
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.4), xp1, mHeight - ly2, xp1, mHeight - mYP(Y1DB))
+            evPrinter.Graphics.DrawLine(GridPen, xp1, mHeight - ly2, xp1, mHeight - mYP(Y1DB))
             ' Minor ticks would fall past the right end of the axis after the last major line.
             If i = X1DB Then
                 Continue For
@@ -283,7 +284,7 @@ Friend Module modPrintTailwaterRatingCurvePlot
         Ycdiff = DatYDiff / 10
         For i = 0 To Y1DB
             ly1 = ly1 + DatYDiff
-            evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.4), xp1, mHeight - ly1, xp2, mHeight - ly1)
+            evPrinter.Graphics.DrawLine(GridPen, xp1, mHeight - ly1, xp2, mHeight - ly1)
             If i = Y1DB Then
                 Continue For
             End If
@@ -293,16 +294,16 @@ Friend Module modPrintTailwaterRatingCurvePlot
                 ' the last depth label.
                 xt1 = mXP(0) - 0.2 * etx1
                 xt2 = mXP(0) + 0.2 * etx1
-                evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), xt1, mHeight - ly2, xt2, mHeight - ly2)
+                evPrinter.Graphics.DrawLine(XPen, xt1, mHeight - ly2, xt2, mHeight - ly2)
                 xt1 = mXP(X1DB) - 0.2 * etx1
                 xt2 = mXP(X1DB) + 0.2 * etx1
-                evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), xt1, mHeight - ly2, xt2, mHeight - ly2)
+                evPrinter.Graphics.DrawLine(XPen, xt1, mHeight - ly2, xt2, mHeight - ly2)
             Next j
         Next i
 
         ' This line marks the first point's elevation, where the depth axis reads zero.
         ly1 = (TWRatingCurve.RatingCurveDataPoints(0).Elevation - mYDatMin) * mYTwipsPerUnit + mYP(0)
-        evPrinter.Graphics.DrawLine(New Pen(Color.Black, 0.5), xp1, mHeight - ly1, xp2, mHeight - ly1)
+        evPrinter.Graphics.DrawLine(XPen, xp1, mHeight - ly1, xp2, mHeight - ly1)
 
         'Title Plain Text
         YRange = "Q (cfs)"
@@ -336,6 +337,7 @@ Friend Module modPrintTailwaterRatingCurvePlot
         pt.Y = mHeight - ly1
         evPrinter.Graphics.DrawString(YRange, printFont, Brushes.Blue, pt)
         XPen.Dispose()
+        GridPen.Dispose()
 
     End Sub
 

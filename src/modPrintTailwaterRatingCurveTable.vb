@@ -122,6 +122,7 @@ Friend Module modPrintTailwaterRatingCurveTable
         Uspoint2.Y = ypos
         ev.Graphics.DrawLine(UnderlinePen, Uspoint1, Uspoint2)
 
+        thefont.Dispose()
         thefont = New Font("Times New Roman", 10)
         linespacing = 1 * ev.Graphics.MeasureString("F", thefont).Height
         ypos = ypos + 0.2 * linespacing
@@ -129,6 +130,9 @@ Friend Module modPrintTailwaterRatingCurveTable
         tstring = "Step Size (ft): " & frmTailWaterRatingCurve1.txtTWRatingCurveStepSize.Text.Trim
         ev.Graphics.DrawString(tstring, thefont, Brushes.Black, xpos, ypos, thestriungformat)
         ypos = ypos + 1.2 * linespacing
+        thefont.Dispose()
+        thestriungformat.Dispose()
+        UnderlinePen.Dispose()
     End Sub
 
     Public Sub GetTableLines(ByRef AllLines As List(Of XSectionValues))
@@ -205,6 +209,7 @@ Friend Module modPrintTailwaterRatingCurveTable
 
         Next j
 
+        PrintFont.Dispose()
     End Sub
 
     ''' <summary>
@@ -270,6 +275,9 @@ Friend Module modPrintTailwaterRatingCurveTable
             pt2.Y = ypos
             ev.Graphics.DrawLine(UnderlinePen, pt1, pt2)
         Next
+        PrintFont.Dispose()
+        thestriungformat.Dispose()
+        UnderlinePen.Dispose()
     End Sub
 
     ''' <summary>
@@ -324,6 +332,9 @@ Friend Module modPrintTailwaterRatingCurveTable
             pt2.Y = ypos
             ev.Graphics.DrawLine(UnderlinePen, pt1, pt2)
         Next
+        PrintFont.Dispose()
+        thestriungformat.Dispose()
+        UnderlinePen.Dispose()
     End Sub
 
 End Module

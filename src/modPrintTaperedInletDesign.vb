@@ -120,6 +120,8 @@ Module modPrintTaperedInletDesign
         WidthOfALine = 1 * ev.Graphics.MeasureString("F", PrintFont).Height
         YPos = YPos + 0.8 * WidthOfALine
         ev.Graphics.DrawString(ThisTextString, PrintFont, Brushes.Black, x, YPos, SF)
+        PrintFont.Dispose()
+        SF.Dispose()
     End Sub
 
     ''' <summary>

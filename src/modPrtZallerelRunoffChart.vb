@@ -123,6 +123,7 @@ Module modPrtZallerelRunoffChart
         printText = "Chart Q:  " & frmZallerelRunoffChart1.lblChartQ.Text.Trim() & "  cfs"
         ev.Graphics.DrawString(printText, printFont, Brushes.Black, pacelyright, ypos, sform)
         printFont.Dispose()
+        sform.Dispose()
 
     End Sub
 
@@ -296,6 +297,7 @@ Module modPrtZallerelRunoffChart
         Next nrowdataptr
         pen1.Dispose()
         printFont.Dispose()
+        sform.Dispose()
     End Sub
 #End Region 'Page_Printe
 
