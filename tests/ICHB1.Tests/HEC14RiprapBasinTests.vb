@@ -76,6 +76,16 @@ Public Class HEC14RiprapBasinTests
     End Sub
 
     <Fact>
+    Public Sub HsOverYeRunsOnUpToTheLastCurveAtD50OverYe065()
+        Dim isError As Boolean
+        Dim message As String = ""
+        Dim justBelow As Double = CDbl(RatioHsYe(2, 0.6499, 1, isError, message))
+        Dim atTheTop As Double = CDbl(RatioHsYe(2, 0.65, 1, isError, message))
+        Assert.False(isError)
+        Assert.Equal(justBelow, atTheTop, 2)
+    End Sub
+
+    <Fact>
     Public Sub TailwaterButtonFillsTheDepthFromTheChannel()
         ' A trapezoidal channel: bottom 10 ft wide, side slopes 2:1, n 0.035, slope 0.01.
         Type(frmTailwaterXSection1.txtChannelSlope, "0.01")

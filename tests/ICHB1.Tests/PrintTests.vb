@@ -18,9 +18,10 @@ Public Class PrintTests
     ''' the text of the PDF that comes out; pdftotext ends each page with a form feed. Other test
     ''' runs may print to the same folder meanwhile, so a fresh mark typed into tokenBox (by default
     ''' the station that the site header shows; upper case, as the font joins ff into one glyph)
-    ''' picks out this print's PDF.
+    ''' picks out this print's PDF. With alsoFromPreview the report is then previewed and printed
+    ''' with the preview's Print button, which must give the same PDF text.
     ''' </summary>
-    Private Shared Function PrintAndRead(what As WhatToPrint, Optional tokenBox As TextBox = Nothing) As String
+    Private Shared Function PrintAndRead(what As WhatToPrint, Optional tokenBox As TextBox = Nothing, Optional alsoFromPreview As Boolean = False) As String
         Dim token = "M" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
         Type(If(tokenBox, frmSiteIdentification1.txtStructureLocation), token)
         Dim seen As New HashSet(Of String)(Directory.GetFiles(PdfFolder, "*.pdf"))
@@ -29,7 +30,32 @@ Public Class PrintTests
         frmSelectPrinter1.cmboInstalledPrinters.SelectedItem = "PDF"
         frmSelectPrinter1.chkPreviewThePrint.Checked = False
         frmSelectPrinter1.SendToPrinter()
+        Dim text = ReadNewPdf(seen, token, what)
+        If Not alsoFromPreview Then Return text
 
+        ' Once the preview window has drawn the pages, its Print button prints its document, as on
+        ' .NET with a standard print controller; Mono's button does not print yet, and its preview
+        ' leaves a preview controller on the document.
+        Dim pressPrint As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler pressPrint.Tick,
+            Sub()
+                Dim preview = Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault
+                If preview Is Nothing Then Return
+                pressPrint.Stop()
+                preview.PrintPreviewControl.Refresh()
+                preview.Document.PrintController = New Drawing.Printing.StandardPrintController
+                preview.Document.Print()
+                preview.Close()
+            End Sub
+        pressPrint.Start()
+        frmSelectPrinter1.chkPreviewThePrint.Checked = True
+        frmSelectPrinter1.SendToPrinter()
+        Assert.Equal(text, ReadNewPdf(seen, token, what))
+        Return text
+    End Function
+
+    ''' <summary>Waits for a PDF, not in seen, that holds token, and returns its text.</summary>
+    Private Shared Function ReadNewPdf(seen As HashSet(Of String), token As String, what As WhatToPrint) As String
         Dim deadline = DateTime.Now.AddSeconds(30)
         Do While DateTime.Now < deadline
             Threading.Thread.Sleep(200)
@@ -119,7 +145,7 @@ Public Class PrintTests
     Public Sub TailwaterCrossSectionTable_PrintsTheTypedPoints()
         TypeCrossSection()
 
-        Dim text = PrintAndRead(WhatToPrint.TailwaterCrossSectionTable)
+        Dim text = PrintAndRead(WhatToPrint.TailwaterCrossSectionTable, alsoFromPreview:=True)
 
         Assert.Contains("TAILWATER CHANNEL CROSS-SECTION", text)
         Assert.Matches("Channel Slope \(ft/ft\):\s+0\.0037", text)
@@ -157,7 +183,7 @@ Public Class PrintTests
     Public Sub TailwaterRatingCurveTable_PrintsTheComputedRows()
         Dim f = ComputeRatingCurve()
 
-        Dim text = PrintAndRead(WhatToPrint.TailwaterRatingCurveTable)
+        Dim text = PrintAndRead(WhatToPrint.TailwaterRatingCurveTable, alsoFromPreview:=True)
 
         Assert.Contains("TAILWATER RATING CURVE", text)
         Assert.Matches("Step Size \(ft\):\s+0\.75", text)
@@ -190,7 +216,7 @@ Public Class PrintTests
         f.btnCompute.PerformClick()
         Assert.True(f.dgvStandardConcretePipe.Rows.Count > 0)
 
-        Dim text = PrintAndRead(WhatToPrint.NORNETIACulvertDesign)
+        Dim text = PrintAndRead(WhatToPrint.NORNETIACulvertDesign, alsoFromPreview:=True)
 
         Assert.Contains("IA DOT STANDARD DESIGNS", text)
         Assert.Contains("1012.4", text)
@@ -218,7 +244,7 @@ Public Class PrintTests
             results.ImportRow(computed)
         Next
 
-        Dim text = PrintAndRead(WhatToPrint.TaperedInletDesign)
+        Dim text = PrintAndRead(WhatToPrint.TaperedInletDesign, alsoFromPreview:=True)
 
         Assert.Contains("Tapered Inlet Design", Page(text, 1))
         Assert.Matches("100\s+-20\s+30\s+YES", Page(text, 1))
@@ -240,7 +266,7 @@ Public Class PrintTests
         f.btnComputeCulvertHydralics.PerformClick()
         Assert.Equal(1, f.dgvGeneralCulvertResults.Rows.Count)
 
-        Dim text = PrintAndRead(WhatToPrint.GeneralCulvertDesign)
+        Dim text = PrintAndRead(WhatToPrint.GeneralCulvertDesign, alsoFromPreview:=True)
 
         Assert.Contains("GENERAL CULVERT DESIGN", text)
         Assert.Matches("96\.25\s+95\.1\s+84", text)
@@ -256,7 +282,7 @@ Public Class PrintTests
         Type(f.txtNEScourHoleCulvertDiam, "4")
         f.cmdCompute.PerformClick()
 
-        Dim text = PrintAndRead(WhatToPrint.NEScourHoleDesign)
+        Dim text = PrintAndRead(WhatToPrint.NEScourHoleDesign, alsoFromPreview:=True)
 
         Assert.Contains("NE SCOUR HOLE DESIGN", text)
         Assert.Matches("140\s+1\.8\s+4", text)
@@ -271,7 +297,7 @@ Public Class PrintTests
         DesignQTableDT.Select("ReturnPeriod = '50'")(0)("Q") = "1234"
         Type(f.txtDesignQTableMethod, "Regional regression, 2019")
 
-        Dim text = PrintAndRead(WhatToPrint.DesignQTable)
+        Dim text = PrintAndRead(WhatToPrint.DesignQTable, alsoFromPreview:=True)
 
         Assert.Contains("DESIGN Q TABLE", text)
         Assert.Matches("50\s+1234", text)
@@ -290,7 +316,7 @@ Public Class PrintTests
         TWQDepthDT.Rows.Add(row)
         f.btnCompute.PerformClick()
 
-        Dim text = PrintAndRead(WhatToPrint.QDepthCalcTable)
+        Dim text = PrintAndRead(WhatToPrint.QDepthCalcTable, alsoFromPreview:=True)
 
         Assert.Contains("TAILWATER: Q-DEPTH", text)
         Assert.Matches(RowPattern(f.dgvTailwaterQDepth, 0), text)
@@ -310,7 +336,7 @@ Public Class PrintTests
         f.chkIncludeMultipleBarrels.Checked = False
         f.btnComputeBarrels.PerformClick()
 
-        Dim text = PrintAndRead(WhatToPrint.DropInletDesign)
+        Dim text = PrintAndRead(WhatToPrint.DropInletDesign, alsoFromPreview:=True)
 
         Assert.Contains("Drop Inlet Design", text)
         Assert.Matches("Q \(ft\^3/s\)\s+100\s", text)
@@ -337,7 +363,7 @@ Public Class PrintTests
         f.cmdCompute.PerformClick()
         Assert.Equal("15.63", f.lblExitVelocity.Text)
 
-        Dim text = PrintAndRead(WhatToPrint.NEPlungeBasinDesign)
+        Dim text = PrintAndRead(WhatToPrint.NEPlungeBasinDesign, alsoFromPreview:=True)
 
         Assert.Contains("NE PLUNGE BASIN DESIGN", text)
         Assert.Matches("250\s+5\s", text)
@@ -363,7 +389,7 @@ Public Class PrintTests
         f.btnCompute.PerformClick()
         Assert.NotEqual("", f.lblCalculatedRiprapSize.Text)
 
-        Dim text = PrintAndRead(WhatToPrint.HEC14RiprapBasinDesign)
+        Dim text = PrintAndRead(WhatToPrint.HEC14RiprapBasinDesign, alsoFromPreview:=True)
 
         Assert.Contains("HEC-14 RIPRAP BASIN DESIGN", text)
         Assert.Matches("Calculated Riprap Size D50 \(ft\)\s+" & Regex.Escape(f.lblCalculatedRiprapSize.Text), text)
