@@ -166,12 +166,19 @@ Public Class StartAndFileTests
         Assert.Equal("Zallerel Culvert Hydraulics V4.0", MainForm.Text)
     End Sub
 
-    <Fact>
-    Public Sub SaveAsThenOpenReadsEveryWindowBack()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub SaveAsThenOpenReadsEveryWindowBack(boxWithNoSizeChosen As Boolean)
         Dim ichFile = Path.Combine(Path.GetTempPath(), "ichb1_" & Guid.NewGuid().ToString("N") & ".ich")
         Try
             FileNew()
             FillEveryWindow()
+            If boxWithNoSizeChosen Then
+                ' A box size that is not in the size table is still saved as width, height and barrels.
+                frmGeneralDesign1.cmboCulvertType.SelectedIndex = 0
+                frmGeneralDesign1.cmboEVTAZOStandardSizes.SelectedIndex = -1
+            End If
             Dim saved = Snapshot()
             Using AnswerFileDialog(ichFile)
                 MainForm.SaveAsToolStripMenuItem.PerformClick()
