@@ -37,7 +37,7 @@ Public Class frmGeneralDesign
 
    End Sub
    Public DisableComboChaining As Boolean
-   Public DiableInletTypeChaining As Boolean
+   Public DisableInletTypeChaining As Boolean
 
    Public Sub ShowTheForm()
       Me.Show()
@@ -142,9 +142,9 @@ Public Class frmGeneralDesign
       End If
 
 
-      Dim NumSizeParmeters As Integer = 0
+      Dim NumSizeParameters As Integer = 0
 
-      NumSizeParmeters = CInt(foundculverttype("NumSizeParameters"))
+      NumSizeParameters = CInt(foundculverttype("NumSizeParameters"))
       ' Everything is hidden first so entries left over from a type with more size parameters do
       ' not stay visible.
       lblSize1.Visible = False
@@ -180,7 +180,7 @@ Public Class frmGeneralDesign
 
       ' Only counts of 1, 2 and 5 show entries; any other count leaves every size entry hidden.
       ' Only lblUnits1 is ever made visible.
-      Select Case NumSizeParmeters
+      Select Case NumSizeParameters
          Case 1
             lblSize1.Text = foundculverttype("Size1Text")
             lblSize1.Visible = True
@@ -252,7 +252,7 @@ Public Class frmGeneralDesign
 
       ' Chaining stays off while the items change and is turned back on before selecting index 0,
       ' so Ke is loaded for the first inlet. At least one inlet row is required.
-      DiableInletTypeChaining = True
+      DisableInletTypeChaining = True
 
       cmboInletType.Items.Clear()
       Dim tmpCulvertInletData() As DataRow = InletsForACulverType(ct)
@@ -260,12 +260,12 @@ Public Class frmGeneralDesign
          cmboInletType.Items.Add(inletdatarow("Description"))
       Next
 
-      DiableInletTypeChaining = False
+      DisableInletTypeChaining = False
       cmboInletType.SelectedIndex = 0
 
    End Sub
    Private Sub cmboInletType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmboInletType.SelectedIndexChanged
-      If DiableInletTypeChaining = False Then
+      If DisableInletTypeChaining = False Then
          LoadWithInletTypeChange()
 
       End If

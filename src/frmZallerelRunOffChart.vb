@@ -63,11 +63,11 @@ Public Class frmZallerelRunOffChart
     End Sub
 
     Private Sub btnComputeQs_Click(sender As Object, e As EventArgs) Handles btnComputeQs.Click
-        Dim vEsg As Boolean = False
-        Dim strEsg As String = ""
-        Call CheckRunoffChartDataIsValid(vEsg, strEsg)
-        If vEsg Then
-            MessageBox.Show(strEsg)
+        Dim bIsError As Boolean = False
+        Dim ErrorMessage As String = ""
+        Call CheckRunoffChartDataIsValid(bIsError, ErrorMessage)
+        If bIsError Then
+            MessageBox.Show(ErrorMessage)
         Else
             ZallerelRunOffChartQs.QValues = ZallerelRunOffChartFrequencyFactors
             ZallerelRunOffChartQs.ComputeZallerelRunoffChartQs()

@@ -66,10 +66,10 @@ Module modPrintGeneralCulvertDesign
         Dim Start As Single = ev.MarginBounds.Top
         ' The site header starts halfway into the top margin. If it ends above the margin, the
         ' body still starts at the margin top.
-        Dim Yasd As Single = Start / 2
-        Call PrintSiteIDHeader(Yasd, ev)
-        If Yasd < Start Then
-            Yasd = Start
+        Dim YPos As Single = Start / 2
+        Call PrintSiteIDHeader(YPos, ev)
+        If YPos < Start Then
+            YPos = Start
         End If
         ' The first three sections are measured and printed only on the first page and are never
         ' split. Only the results table (index 3) and the legend carry over to later pages.
@@ -83,32 +83,32 @@ Module modPrintGeneralCulvertDesign
                 cpdd.PrintDone = False
                 cpdd.lastDataLinePrinted = -1
             Next
-            ' Yasd advances through each call, so the order of these calls is the vertical order
+            ' YPos advances through each call, so the order of these calls is the vertical order
             ' on the page.
-            Call CPD(0).PrintTheHeader(Yasd, True)
-            Call CPD(0).PrintTheDataLines(Yasd, True)
-            Call CPD(1).PrintTheHeader(Yasd, True)
-            Call CPD(1).PrintTheDataLines(Yasd, True)
-            Call CPD(2).PrintTheHeader(Yasd, True)
-            Call CPD(2).PrintTheDataLines(Yasd, True)
+            Call CPD(0).PrintTheHeader(YPos, True)
+            Call CPD(0).PrintTheDataLines(YPos, True)
+            Call CPD(1).PrintTheHeader(YPos, True)
+            Call CPD(1).PrintTheDataLines(YPos, True)
+            Call CPD(2).PrintTheHeader(YPos, True)
+            Call CPD(2).PrintTheDataLines(YPos, True)
         End If
         If FirstPage Then
             FirstPage = False
         End If
         ' With four sections this is 3, so the loop below handles only the results table.
-        Dim binf As Integer = CPD.Count - 1
+        Dim LastIndex As Integer = CPD.Count - 1
         ev.HasMorePages = False
-        For i As Integer = 3 To binf   ' So if index is 3 to 4-1
+        For i As Integer = 3 To LastIndex   ' So if index is 3 to 4-1
             If CPD(i).PrintDone = False Then
                 CPD(i).ev = ev
                 ' A header that does not fit is not started. The whole section moves to the next
                 ' page instead.
-                If Yasd + CPD(i).HeaderPrintHeight > ev.MarginBounds.Bottom Then
+                If YPos + CPD(i).HeaderPrintHeight > ev.MarginBounds.Bottom Then
                     ev.HasMorePages = True
                     Exit Sub
                 End If
-                CPD(i).PrintTheHeader(Yasd, True)
-                CPD(i).PrintTheDataLines(Yasd, True)
+                CPD(i).PrintTheHeader(YPos, True)
+                CPD(i).PrintTheDataLines(YPos, True)
                 ' PrintDone still false after printing means the data rows filled the page. This
                 ' page ends and the next one resumes the table.
                 If CPD(i).PrintDone = False Then
@@ -119,14 +119,14 @@ Module modPrintGeneralCulvertDesign
         Next
         ' Reaching here means every section is done, so only the legend can ask for more pages.
         ev.HasMorePages = False
-        binf = TrailLabels.TrailingLabels.Count - 1
+        LastIndex = TrailLabels.TrailingLabels.Count - 1
         TrailLabels.ev = ev
         ' This resumes the legend after the last line drawn on an earlier page.
-        For i As Integer = TrailLabels.lastDataLinePrinted + 1 To binf
-            Call TrailLabels.PrintAResultLine(Yasd, i)
+        For i As Integer = TrailLabels.lastDataLinePrinted + 1 To LastIndex
+            Call TrailLabels.PrintAResultLine(YPos, i)
             ' The check comes after the line is drawn, so that line stays on this page. The i <
-            ' binf test stops an empty extra page when the final line crosses the bottom margin.
-            If Yasd > ev.MarginBounds.Bottom AndAlso i < binf Then
+            ' LastIndex test stops an empty extra page when the final line crosses the bottom margin.
+            If YPos > ev.MarginBounds.Bottom AndAlso i < LastIndex Then
                 ev.HasMorePages = True
                 TrailLabels.lastDataLinePrinted = i
                 Exit Sub

@@ -104,11 +104,11 @@ Friend Module modPrintTailwaterRatingCurveTable
         Dim xpos As Single = ev.MarginBounds.Left
         Dim thefont As New Font("Times New Roman", 11)
         Dim linespacing As Single = 0
-        Dim thestriungformat As New StringFormat
+        Dim thestringformat As New StringFormat
         linespacing = 1 * ev.Graphics.MeasureString("F", thefont).Height
         ypos = ypos + linespacing
         Dim tstring As String = "TAILWATER RATING CURVE"
-        ev.Graphics.DrawString(tstring, thefont, Brushes.Black, xpos, ypos, thestriungformat)
+        ev.Graphics.DrawString(tstring, thefont, Brushes.Black, xpos, ypos, thestringformat)
 
         ypos = ypos + linespacing
         ' The underline is sized to the typographic width of the title.
@@ -128,10 +128,10 @@ Friend Module modPrintTailwaterRatingCurveTable
         ypos = ypos + 0.2 * linespacing
         ' The step size is shown exactly as typed on the form, trimmed.
         tstring = "Step Size (ft): " & frmTailWaterRatingCurve1.txtTWRatingCurveStepSize.Text.Trim
-        ev.Graphics.DrawString(tstring, thefont, Brushes.Black, xpos, ypos, thestriungformat)
+        ev.Graphics.DrawString(tstring, thefont, Brushes.Black, xpos, ypos, thestringformat)
         ypos = ypos + 1.2 * linespacing
         thefont.Dispose()
-        thestriungformat.Dispose()
+        thestringformat.Dispose()
         UnderlinePen.Dispose()
     End Sub
 
@@ -222,7 +222,7 @@ Friend Module modPrintTailwaterRatingCurveTable
         Dim PrintFont As New Font("Times New Roman", 9)
         Dim lineheight As Single = 0
         Dim CheckLen As Single = 0
-        Dim thestriungformat As New StringFormat
+        Dim thestringformat As New StringFormat
         lineheight = 1 * ev.Graphics.MeasureString("F", PrintFont).Height
         Dim ypos1 As Single
         Dim xpos1 As Single
@@ -256,7 +256,7 @@ Friend Module modPrintTailwaterRatingCurveTable
                 ' Each cell is right-aligned, half a gap inside the column's right edge.
                 xpos1 = XCol(col + 1) - cw - lineblank / 2
                 stringtoprint = pheights.ALine(col).ToString.Trim
-                ev.Graphics.DrawString(stringtoprint, PrintFont, Brushes.Black, xpos1, ypos, thestriungformat)
+                ev.Graphics.DrawString(stringtoprint, PrintFont, Brushes.Black, xpos1, ypos, thestringformat)
             Next
 
             ypos = ypos + 1.2 * lineheight
@@ -276,7 +276,7 @@ Friend Module modPrintTailwaterRatingCurveTable
             ev.Graphics.DrawLine(UnderlinePen, pt1, pt2)
         Next
         PrintFont.Dispose()
-        thestriungformat.Dispose()
+        thestringformat.Dispose()
         UnderlinePen.Dispose()
     End Sub
 
@@ -289,7 +289,7 @@ Friend Module modPrintTailwaterRatingCurveTable
         Dim PrintFont As New Font("Times New Roman", 9)
         Dim lineheight As Single = 0
         Dim CheckLen As Single = 0
-        Dim thestriungformat As New StringFormat
+        Dim thestringformat As New StringFormat
         lineheight = 1 * ev.Graphics.MeasureString("F", PrintFont).Height
         Dim ypos1 As Single
         Dim xpos1 As Single
@@ -311,7 +311,7 @@ Friend Module modPrintTailwaterRatingCurveTable
             cw = ev.Graphics.MeasureString(TopLine.ALine(col).ToString, PrintFont).Width
             xpos1 = XCol(col + 1) - cw - lineblank / 2
             stringtoprint = TopLine.ALine(col).ToString.Trim
-            ev.Graphics.DrawString(stringtoprint, PrintFont, Brushes.Black, xpos1, ypos, thestriungformat)
+            ev.Graphics.DrawString(stringtoprint, PrintFont, Brushes.Black, xpos1, ypos, thestringformat)
         Next
 
         ypos = ypos + 1.2 * lineheight
@@ -333,7 +333,7 @@ Friend Module modPrintTailwaterRatingCurveTable
             ev.Graphics.DrawLine(UnderlinePen, pt1, pt2)
         Next
         PrintFont.Dispose()
-        thestriungformat.Dispose()
+        thestringformat.Dispose()
         UnderlinePen.Dispose()
     End Sub
 

@@ -60,8 +60,8 @@ Module modPrtZallerelRunoffChart
         Dim topmargin As Single = ev.MarginBounds.Top
         Dim printFont As New Font("Times New Roman", 12)
         Dim lineHeight As Single = 0
-        Dim pacelyleft As Single = 0
-        Dim pacelyright As Single = 0
+        Dim LabelWidth As Single = 0
+        Dim LabelXPos As Single = 0
         Dim sform As New StringFormat
         Dim slabel As String = ""
 
@@ -81,7 +81,7 @@ Module modPrtZallerelRunoffChart
         If frmZallerelRunoffChart1.radbtnSelect.Checked Then
 
             slabel = "Land Use:"
-            pacelyleft = ev.Graphics.MeasureString(slabel, printFont, 1000, StringFormat.GenericTypographic).Width
+            LabelWidth = ev.Graphics.MeasureString(slabel, printFont, 1000, StringFormat.GenericTypographic).Width
 
             ypos = CSng(ypos + 1.8 * lineHeight)
             printText = "Land Use: " & frmZallerelRunoffChart1.cmboIRCLandUse.Text.Trim()
@@ -90,18 +90,18 @@ Module modPrtZallerelRunoffChart
             slabel = "Slope:"
             ' Right-aligns "Slope:" so its colon ends where "Land Use:" ends. For example, with
             ' "Land Use:" 60 wide and "Slope:" 35 wide, the text starts 25 right of the margin.
-            pacelyright = leftmargin + pacelyleft - ev.Graphics.MeasureString(slabel, printFont, 1000, StringFormat.GenericTypographic).Width
+            LabelXPos = leftmargin + LabelWidth - ev.Graphics.MeasureString(slabel, printFont, 1000, StringFormat.GenericTypographic).Width
 
             ypos = CSng(ypos + lineHeight)
             printText = slabel & " " & frmZallerelRunoffChart1.cmboIRCSlope.Text.Trim()
-            ev.Graphics.DrawString(printText, printFont, Brushes.Black, pacelyright, ypos, sform)
+            ev.Graphics.DrawString(printText, printFont, Brushes.Black, LabelXPos, ypos, sform)
 
             slabel = "LF:"
-            pacelyright = leftmargin + pacelyleft - ev.Graphics.MeasureString(slabel, printFont, 1000, StringFormat.GenericTypographic).Width
+            LabelXPos = leftmargin + LabelWidth - ev.Graphics.MeasureString(slabel, printFont, 1000, StringFormat.GenericTypographic).Width
 
             ypos = CSng(ypos + lineHeight)
             printText = slabel & " " & frmZallerelRunoffChart1.lblLFFactor.Text.Trim()
-            ev.Graphics.DrawString(printText, printFont, Brushes.Black, pacelyright, ypos, sform)
+            ev.Graphics.DrawString(printText, printFont, Brushes.Black, LabelXPos, ypos, sform)
 
         Else
 
@@ -109,19 +109,19 @@ Module modPrtZallerelRunoffChart
             printText = "User Land Use/Slope Description: " & frmZallerelRunoffChart1.txtDescription.Text.Trim()
             ev.Graphics.DrawString(printText, printFont, Brushes.Black, leftmargin, ypos, sform)
 
-            pacelyright = leftmargin
+            LabelXPos = leftmargin
 
             ypos = CSng(ypos + lineHeight)
             printText = "User LF:  " & frmZallerelRunoffChart1.txtUserLF.Text.Trim()
-            ev.Graphics.DrawString(printText, printFont, Brushes.Black, pacelyright, ypos, sform)
+            ev.Graphics.DrawString(printText, printFont, Brushes.Black, LabelXPos, ypos, sform)
 
         End If
 
-        pacelyright = leftmargin
+        LabelXPos = leftmargin
         ypos = CSng(ypos + 1.8 * lineHeight)
 
         printText = "Chart Q:  " & frmZallerelRunoffChart1.lblChartQ.Text.Trim() & "  cfs"
-        ev.Graphics.DrawString(printText, printFont, Brushes.Black, pacelyright, ypos, sform)
+        ev.Graphics.DrawString(printText, printFont, Brushes.Black, LabelXPos, ypos, sform)
         printFont.Dispose()
         sform.Dispose()
 

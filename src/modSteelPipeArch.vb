@@ -388,7 +388,7 @@ Module modSteelPipeArch
         Dim unsub_K As Double
         Dim unsub_M As Double
         Dim unsub_Eq As Integer
-        Dim issbumerged As Boolean
+        Dim issubmerged As Boolean
 
 
         ' These values are zero until GetParametersForEVTAZOStandardSteelPipeArchDesign has run,
@@ -398,7 +398,7 @@ Module modSteelPipeArch
         unsub_K = mRCPICUnSub_K
         unsub_M = mRCPICUnSub_M
         unsub_Eq = mRCPICUnSubEqNum
-        issbumerged = False
+        issubmerged = False
 
         ' Compute the results
         Dim Q As Double
@@ -422,7 +422,7 @@ Module modSteelPipeArch
             Brft = SDR.BRFt
             CrFt = SDR.CRFt
 
-            SDR.InletHWioD = PipeArchHWiD(Q, spanft, riseft, Brft, TrFt, CrFt, culvertslope, unsub_Eq, unsub_K, unsub_M, sub_c, sub_y, issbumerged)
+            SDR.InletHWioD = PipeArchHWiD(Q, spanft, riseft, Brft, TrFt, CrFt, culvertslope, unsub_Eq, unsub_K, unsub_M, sub_c, sub_y, issubmerged)
             ' InletH is the head above the crown, and HWi is the head above the invert. For
             ' example, HWi/D of 1.5 with a 4 ft rise gives HWi = 6 ft and InletH = 2 ft.
             SDR.InletH = SDR.InletHWioD * riseft - riseft
