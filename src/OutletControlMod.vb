@@ -13,7 +13,7 @@ Module OutletControlMod
         ' RH holds R^(2/3) and Sf the square root of the friction slope, with 1.486 as the US-unit
         ' Manning constant. That is why Hf squares Sf.
         Dim RH As Double = (A / P) ^ (2 / 3)
-        Dim Sf As Double = (Q * ManningN / (1.486 * A * RH))
+        Dim Sf As Double = (Q * ManningN / (ManningCoefficient * A * RH))
         Dim Hf As Double = Sf * Sf * BarrelLength
         CircHL = (1 + Ke) * (V * V) / (2 * 32.1744) + Hf
 
@@ -39,7 +39,7 @@ Module OutletControlMod
         Dim RH As Double
         Dim V As Double = Q / A
         RH = (A / P) ^ (2 / 3)
-        Dim Sf As Double = (Q * ManningN / (1.486 * A * RH))
+        Dim Sf As Double = (Q * ManningN / (ManningCoefficient * A * RH))
         Dim Hf As Double = Sf * Sf * BarrelLength
 
         ' Example: a 4 by 3 box with Q 60 and Ke 0.5 gives V = 5 and a velocity term of about
@@ -76,7 +76,7 @@ Module OutletControlMod
         Dim RH As Double
         Dim V As Double = Q / A
         RH = (A / P) ^ (2 / 3)
-        Dim Sf As Double = (Q * ManningN / (1.486 * A * RH))
+        Dim Sf As Double = (Q * ManningN / (ManningCoefficient * A * RH))
         Dim Hf As Double = Sf * Sf * BarrelLength
         ArchPipeHL = (1 + Ke) * (V * V) / (2 * 32.1744) + Hf
 

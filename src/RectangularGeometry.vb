@@ -92,7 +92,7 @@ Module RectangularGeometry
         If Width <= 0.001 Then Return CriticalDepth
         ' 32.1726 is g in ft/s^2. Example: Q 100, width 4 gives q = 25 and yc =
         ' (625/32.1726)^(1/3) = 2.69 ft.
-        CriticalDepth = (Q * Q / (Width * Width * 32.1726)) ^ (1 / 3)
+        CriticalDepth = (Q * Q / (Width * Width * GravityEnglishUnits)) ^ (1 / 3)
     End Function
 
     Public Function EGLSlope(ByVal Q As Double, ByVal Width As Double, ByVal Height As Double, ByVal Depth As Double, ByVal ManningN As Double) As Double

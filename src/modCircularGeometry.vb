@@ -17,7 +17,7 @@ Module modCircularGeometry
         P = WetP(Diam, Depth)
         R = A / P
         R = R ^ (2.0 / 3.0)
-        FlowRate = (1.486 / ManningN) * A * R * Math.Sqrt(CulSlope)
+        FlowRate = (ManningCoefficient / ManningN) * A * R * Math.Sqrt(CulSlope)
         ManningQ = FlowRate
     End Function
     Public Function NormalDepth(ByVal Diam As Double, ByVal QT As Double, ByVal MannN As Double, ByVal CulSlope As Double, ByRef yn As Double, ByRef errflag As Integer, ByRef errmsg As String, ByRef itcount As Integer) As Integer
@@ -162,7 +162,7 @@ Module modCircularGeometry
             CriticalDepth = 0.0
             Exit Function
         End If
-        Fc = ((Q * Q) / 32.1726)
+        Fc = ((Q * Q) / GravityEnglishUnits)
         ysmall = mintol
         A = FlowArea(Diam, ysmall)
         B = TopWidth(Diam, ysmall)

@@ -273,7 +273,7 @@ Module modPipeArchGeometry
             Exit Function
         End If
 
-        Dim QQ As Double = Q * Q / 32.1726
+        Dim QQ As Double = Q * Q / GravityEnglishUnits
         Dim y1 As Double = SmallDepth
         Dim A1 As Double = FlowArea(Span, Rise, BR, TR, CR, y1)
         Dim T1 As Double = TopWidth(Span, Rise, BR, TR, CR, y1)
@@ -542,7 +542,7 @@ Module modPipeArchGeometry
 
         ' 1.486 is the US customary Manning constant. ManningN must be nonzero and CulSlope not
         ' negative.
-        qt = 1.486 / ManningN * ar * Math.Sqrt(CulSlope)
+        qt = ManningCoefficient / ManningN * ar * Math.Sqrt(CulSlope)
         ManningQ = qt
 
     End Function

@@ -794,7 +794,7 @@ BadFile:
             Dim tmptManningN As Double
             Dim tmptArea, tmptConveyance As Double
             Dim segTopWid, segTopLen, segBotWid, segBotLen As Double
-            Dim C1 As Double = 1.486 ' holds for english units
+            Dim C1 As Double = ManningCoefficient ' holds for english units
             Dim C2 As Double = 5.0 / 3.0 'power 
             Dim C3 As Double = 2.0 / 3.0 'power
             Dim Tmptffrac, P2frac As Double

@@ -608,7 +608,7 @@ Module modTaperedInletDesign
                         ' Specific energy at critical depth in feet, with g = 32.1726 ft/s². For
                         ' example, 64 cfs in a 4 ft wide box at yc = 2 ft gives V = 8 ft/s, a
                         ' velocity head of about 0.99 ft and SE1 of about 2.99 ft.
-                        inlet1.SE1 = yc + (velocity * velocity) / 2 / 32.1726
+                        inlet1.SE1 = yc + (velocity * velocity) / 2 / GravityEnglishUnits
 
                         'the hydraulic grade (or energy) line at the inlet throat, based on the point velocity head and water surface
                         'elevation at the inlet throat.
@@ -795,7 +795,7 @@ Module modTaperedInletDesign
     ''' DL.
     ''' </summary>
     Public Function BarrelEnergy(ByVal Depth As Double, ByVal Vel As Double, ByVal SEGL As Double, ByVal DL As Double) As Double
-        Return Depth + (Vel * Vel) / 2 / 32.1726 + (SEGL * DL / 2)
+        Return Depth + (Vel * Vel) / 2 / GravityEnglishUnits + (SEGL * DL / 2)
     End Function
 
     ''' <summary>
