@@ -20,11 +20,6 @@ Module modPrintDesignQTable
 
 
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
-        FirstPage = True
-        ' Starting at 1 makes the row loop begin at index 2, after the two caption rows that the
-        ' header prints.
-        lastlineprinted = 1
-        PrintDesignQTableDone = False
         Try
             Dim pd As New PrintDocument()
             pd.PrinterSettings.PrinterName = modPrinters.SelectedPrinter
@@ -46,6 +41,8 @@ Module modPrintDesignQTable
 
     Private Sub pd_BeginPrint(ByVal sender As Object, ByVal ev As PrintEventArgs)
         FirstPage = True
+        ' Starting at 1 makes the row loop begin at index 2, after the two caption rows that the
+        ' header prints.
         lastlineprinted = 1
         PrintDesignQTableDone = False
     End Sub

@@ -16,7 +16,6 @@ Module modPrintDropInletDesign
     ''' second time.
     ''' </summary>
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
-        FirstPage = True
         CPD = New List(Of CulvertTypePrintData2)
         Dim CTD As CulvertTypePrintData2
 

@@ -9,9 +9,8 @@ Module modPrintGeneralCulvertDesign
     ''' them in landscape. Any exception is shown only as a message box.
     ''' </summary>
     Public Sub SendToPrinter(DoPreview As Boolean)
-        ' Module-level state persists between print jobs, so the first-page flag and the section
-        ' list are reset on every call.
-        FirstPage = True
+        ' Module-level state persists between print jobs, so the section list is rebuilt on every
+        ' call, and pd_BeginPrint resets the first-page flag and the trailing labels for each job.
         CPD = New List(Of CulvertTypePrintDataGeneralDesign)
         Dim cpdd As New CulvertTypePrintDataGeneralDesign
         cpdd.CulvertTypeIndex = 0
@@ -35,8 +34,6 @@ Module modPrintGeneralCulvertDesign
         ' Only the results section holds the allowable headwater elevation.
         cpdd.AllowableHeadWaterElevation = frmGeneralDesign1.txtAllowableHeadwaterElevation.Text.Trim
         CPD.Add(cpdd)
-        TrailLabels = New CulvertTrailingLinesPrintData
-        GetTheTrailingLabels(TrailLabels)
         Try
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter

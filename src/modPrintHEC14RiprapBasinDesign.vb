@@ -14,9 +14,6 @@ Module modPrintHEC14RiprapBasinDesign
     ''' it becomes.
     ''' </summary>
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
-        ' Reset on every call so the sections are drawn on the first page of each new print or
-        ' preview job.
-        FirstPage = True
 
         ' The list is rebuilt on every call, so a second print or preview never reuses or adds to
         ' the sections of an earlier one.
@@ -65,6 +62,8 @@ Module modPrintHEC14RiprapBasinDesign
             Dim pd As PrintDocument = New PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
+            ' Reset for each job so the sections are drawn on the first page of each new print or
+            ' preview job.
             AddHandler pd.BeginPrint, Sub(s As Object, e As PrintEventArgs) FirstPage = True
             If DoPreview Then
                 Dim ppvw As New PrintPreviewDialog

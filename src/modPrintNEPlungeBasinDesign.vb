@@ -12,7 +12,6 @@ Module modPrintNEPlungeBasinDesign
     ''' page shows the form values as they were at this call, not at the time PrintPage fires.
     ''' </summary>
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
-        FirstPage = True
         ' A new list on every call keeps sections from an earlier print from piling up.
         ' pd_PrintPage reads exactly indexes 0 through 5.
         CPD = New List(Of PrintDataType3)

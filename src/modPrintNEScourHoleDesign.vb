@@ -9,10 +9,6 @@ Module modPrintNEScourHoleDesign
     ''' </summary>
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
 
-        ' The module keeps this flag between calls, and pd_PrintPage lays out tables only while it
-        ' is True.
-        FirstPage = True
-
         ' Starting with a fresh list keeps tables from an earlier print from appearing again.
         CPD = New List(Of PrintDataType3)
 
@@ -42,6 +38,8 @@ Module modPrintNEScourHoleDesign
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
 
+            ' The module keeps this flag between jobs, and pd_PrintPage lays out tables only while it
+            ' is True.
             AddHandler pd.BeginPrint, Sub(s As Object, e As System.Drawing.Printing.PrintEventArgs) FirstPage = True
             AddHandler pd.PrintPage, AddressOf pd_PrintPage
 

@@ -8,10 +8,8 @@ Module modPrintNORNETIAStandardDesign
 
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
 
-        ' All print state is reset and the tables rebuilt on each call, so a second print starts
-        ' from the first page with freshly measured columns.
-        FirstPage = True
-        lastlineprinted = 1
+        ' The tables are rebuilt on each call and pd_BeginPrint resets the print state, so a second
+        ' print starts from the first page with freshly measured columns.
         PrintCulvertTypeIndex = 0
 
         CPD = New List(Of CulvertTypePrintData)

@@ -13,12 +13,6 @@ Module modPrintQDepthCalcTable
 
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
 
-        FirstPage = True
-        ' AllLines indexes 0 and 1 are the two caption rows, which PrintTableHeader draws, so data
-        ' printing starts after index 1.
-        lastlineprinted = 1
-        PrintQDepthTableDone = False
-
         Try
             Dim pd As New System.Drawing.Printing.PrintDocument
             pd.PrinterSettings.PrinterName = SelectedPrinter
@@ -44,6 +38,8 @@ Module modPrintQDepthCalcTable
     Private Sub pd_BeginPrint(ByVal sender As System.Object, ByVal ev As System.Drawing.Printing.PrintEventArgs)
 
         FirstPage = True
+        ' AllLines indexes 0 and 1 are the two caption rows, which PrintTableHeader draws, so data
+        ' printing starts after index 1.
         lastlineprinted = 1
         PrintQDepthTableDone = False
 

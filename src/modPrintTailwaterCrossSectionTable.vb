@@ -17,9 +17,6 @@ Public Module modPrintTailwaterCrossSectionTable
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
         'this procedure is called from the preview button and the print button
         'and sets things up for either preview or hard printing
-        FirstPage = True
-        ' Index 0 of AllLines is the column header, so the first data row printed is index 1.
-        lastlineprinted = 0
 
 
         ' Any failure while setting up or printing is shown in a message box rather than raised to
@@ -52,6 +49,7 @@ Public Module modPrintTailwaterCrossSectionTable
 
     Private Sub pd_BeginPrint(ByVal sender As Object, ByVal ev As PrintEventArgs)
         FirstPage = True
+        ' Index 0 of AllLines is the column header, so the first data row printed is index 1.
         lastlineprinted = 0
     End Sub
 

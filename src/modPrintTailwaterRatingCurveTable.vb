@@ -17,12 +17,6 @@ Friend Module modPrintTailwaterRatingCurveTable
 
     Public Sub SendToPrinter(ByVal DoPreview As Boolean)
 
-        'Not designed for multiple pages, but adding logic just in case.
-        FirstPage = True
-        ' The first two entries of AllLines are the heading lines, so the data rows start at index
-        ' 2.
-        lastlineprinted = 1
-
         Try
 
             'Setup printing document
@@ -49,7 +43,10 @@ Friend Module modPrintTailwaterRatingCurveTable
     End Sub
 
     Private Sub pd_BeginPrint(ByVal sender As System.Object, ByVal ev As PrintEventArgs)
+        'Not designed for multiple pages, but adding logic just in case.
         FirstPage = True
+        ' The first two entries of AllLines are the heading lines, so the data rows start at index
+        ' 2.
         lastlineprinted = 1
     End Sub
 

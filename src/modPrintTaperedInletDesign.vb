@@ -9,9 +9,6 @@ Module modPrintTaperedInletDesign
     Private FirstPage As Boolean
     Private MinDistanceToEnd As Single
     Public Sub SendToPrinter(DoPreview As Boolean)
-        ' Reset on every print or preview so the input table and column layout are produced again
-        ' on the new job's first page.
-        FirstPage = True
         ' Rebuilt on each call so the tables reflect the form and the results table as they are
         ' now.
         CPD = New List(Of CulvertTypePrintData2)
@@ -60,8 +57,8 @@ Module modPrintTaperedInletDesign
     End Sub
 
 
-    ' Each job on the document, including a print started from the preview, starts its tables
-    ' from the first row.
+    ' Each job on the document, including a print started from the preview, produces the input
+    ' table and column layout again on its first page and starts its tables from the first row.
     Private Sub pd_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs)
         FirstPage = True
         For Each C As CulvertTypePrintData2 In CPD
